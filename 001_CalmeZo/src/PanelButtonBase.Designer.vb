@@ -1,0 +1,4 @@
+Partial Class PanelButtonBase
+    Inherits System.Windows.Forms.Button
+
+End Class

@@ -1,0 +1,103 @@
+Public Class frm_Item
+    Private Class Item
+        ''' <summary>チェックボックス</summary>
+        Public chkBox As CheckBox
+        ''' <summary>対象列</summary>
+        Public Col As Integer
+
+        Public Sub New(chkBox As CheckBox, Col As Integer)
+            Me.chkBox = chkBox
+            Me.Col = Col
+        End Sub
+    End Class
+
+    ''' <summary>親フォーム</summary>
+    Private m_main As frm_main = Nothing
+
+    ''' <summary>チェックボックスと列番号</summary>
+    Private m_ItemList As List(Of Item) = Nothing
+
+    Public Sub New(f_main As frm_main)
+        '' コントロールの初期化
+        Me.InitializeComponent()
+
+        '' 親フォーム
+        Me.m_main = f_main
+
+        Me.m_ItemList = New List(Of Item)
+
+        '' 項目リスト
+        Me.m_ItemList.Add(New Item(chk_日付, 4))
+        ' Columns missing from this list, such as 0 to 3 and 5, are never shown or hidden by this
+        ' dialog.
+        Me.m_ItemList.Add(New Item(chk_設計値_Xm, 6))
+        Me.m_ItemList.Add(New Item(chk_設計値_Ym, 7))
+        Me.m_ItemList.Add(New Item(chk_設計値_改良体天端深度Hm, 8))
+        Me.m_ItemList.Add(New Item(chk_設計値_深度m, 9))
+        Me.m_ItemList.Add(New Item(chk_施工実績_杭径mm, 10))
+        Me.m_ItemList.Add(New Item(chk_施工実績_Xm, 11))
+        Me.m_ItemList.Add(New Item(chk_施工実績_Ym, 12))
+        Me.m_ItemList.Add(New Item(chk_施工実績_改良体天端深度Hm, 13))
+        ' The column number, not the position in this list, decides which sheet column a box
+        ' controls; 深度 drives column 15 and 改良長 drives column 14.
+        Me.m_ItemList.Add(New Item(chk_施工実績_深度m, 15))
+        Me.m_ItemList.Add(New Item(chk_施工実績_改良長m, 14))
+        Me.m_ItemList.Add(New Item(chk_規格値_ΔXm, 16))
+        Me.m_ItemList.Add(New Item(chk_規格値_ΔYm, 17))
+        Me.m_ItemList.Add(New Item(chk_基準高_ΔHcm, 18))
+        Me.m_ItemList.Add(New Item(chk_設計深度_ΔLcm, 19))
+        Me.m_ItemList.Add(New Item(chk_合否判定, 20))
+        Me.m_ItemList.Add(New Item(chk_着底トルクkNm, 21))
+    End Sub
+
+    Private Sub frm_Item_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        '' チェックボックスの状態を反映
+        Me.m_ItemList.ForEach(Sub(d)
+                                  ' Boxes are loaded from the sheet's current state each time the
+                                  ' dialog is shown, so Cancel leaves the sheet as it was.
+                                  d.chkBox.Checked = Not Me.m_main.sht_杭一覧.Columns(d.Col).Hidden
+                              End Sub)
+    End Sub
+
+    Private Sub btn_OK_Click(sender As Object, e As EventArgs) Handles btn_OK.Click
+        '' 描画凍結
+        Me.m_main.sht_杭一覧.Redraw = False
+
+        '' チェックボックスの状態を反映
+        Me.m_ItemList.ForEach(Sub(d)
+                                  Me.m_main.sht_杭一覧.Columns(d.Col).Hidden = Not d.chkBox.Checked
+                              End Sub)
+
+        '' 描画凍結解除
+        Me.m_main.sht_杭一覧.Redraw = True
+
+        '' 親フォームを取得
+        Dim m_mainF As Form = Me.m_main.sht_杭一覧.FindForm
+
+        ' When the sheet sits in a different form, that window is sized to 50 plus the widths of
+        ' all visible columns; visible widths 80, 60 and 100 give 290.
+        If m_mainF IsNot Me.m_main Then
+            '' フォームのサイズ変更
+            m_mainF.Width = 50 + Enumerable.Range(0, Me.m_main.sht_杭一覧.MaxColumns).Where(Function(Col) Not Me.m_main.sht_杭一覧.Columns(Col).Hidden).Sum(Function(Col) Me.m_main.sht_杭一覧.Columns(Col).Width)
+        End If
+
+        '' ダイアログをOK扱いで終了
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+    End Sub
+
+    Private Sub btn_Cancel_Click(sender As Object, e As EventArgs) Handles btn_Cancel.Click
+        '' ダイアログをキャンセル
+        Me.DialogResult = Windows.Forms.DialogResult.Cancel
+    End Sub
+
+    Private Sub btn_初期値_Click(sender As Object, e As EventArgs) Handles btn_初期値.Click
+        Dim msi = {chk_日付, chk_施工実績_改良体天端深度Hm, chk_施工実績_改良長m, chk_合否判定}
+
+        '' チェックボックスの状態を反映
+        Me.m_ItemList.ForEach(Sub(d)
+                                  ' Only the boxes change here; the sheet changes when OK is
+                                  ' pressed.
+                                  d.chkBox.Checked = msi.Contains(d.chkBox)
+                              End Sub)
+    End Sub
+End Class
