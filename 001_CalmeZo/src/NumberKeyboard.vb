@@ -60,9 +60,9 @@ Public Class NumberKeyboard
     Private Sub Keybord0KeyPanelButton_Click(sender As Object, e As EventArgs) Handles Keybord7KeyPanelButton.Click, Keybord9KeyPanelButton.Click, Keybord6KeyPanelButton.Click, Keybord5KeyPanelButton.Click, Keybord4KeyPanelButton.Click, Keybord3KeyPanelButton.Click, Keybord2KeyPanelButton.Click, Keybord1KeyPanelButton.Click, Keybord0KeyPanelButton.Click, Keybord8KeyPanelButton.Click, Keybord7KeyPanelButton.DelayOnClick, Keybord9KeyPanelButton.DelayOnClick, Keybord6KeyPanelButton.DelayOnClick, Keybord5KeyPanelButton.DelayOnClick, Keybord4KeyPanelButton.DelayOnClick, Keybord3KeyPanelButton.DelayOnClick, Keybord2KeyPanelButton.DelayOnClick, Keybord1KeyPanelButton.DelayOnClick, Keybord0KeyPanelButton.DelayOnClick, Keybord8KeyPanelButton.DelayOnClick
         Dim sendBtn As Button = sender
 
-        ' Braces send the button text as one literal key, so each digit button's Text must stay a
-        ' single character.
-        SendKeys.Send("{" & sendBtn.Text & "}")
+        ' A single digit is sent as itself; it needs no braces, so each digit button's Text must
+        ' stay a single character.
+        SendKeys.Send(sendBtn.Text)
     End Sub
 
     Private Sub ClearKeyPanelButton_Click(sender As Object, e As EventArgs) Handles ClearKeyPanelButton.Click

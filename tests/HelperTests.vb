@@ -1,0 +1,49 @@
+Imports YFIND
+
+''' <summary>Y29: the helpers the jobs rest on.</summary>
+Public Class HelperTests
+
+    <Fact>
+    Public Sub VB2_ByteFunctionsCountShiftJisBytes()
+        Assert.Equal(5, VB2.LenB("AあｱB"))
+        Assert.Equal("Aあ", VB2.LeftB("AあB", 3))
+        Assert.Equal("AあB", VB2.LeftB("AあB", 10))
+        Assert.Null(VB2.LeftB(Nothing, 1))
+        Assert.Equal("あB", VB2.RightB("AあB", 3))
+        Assert.Equal("あB", VB2.MidB("AあBい", 2, 3))
+        Assert.Equal("C", VB2.MidB("ABC", 3, 5))
+        Assert.Equal("", VB2.MidB("ABC", 5, 1))
+        Assert.Equal("4", VB2.InStrB("AあB", "B"))
+        Assert.Equal("0", VB2.InStrB("ABC", "Z"))
+        Assert.Equal("あ   ", VB2.MyPadRight("あ", 5))
+        Assert.Equal("あい", VB2.MyPadRight("あいう", 4))
+        Assert.Equal("ｱｲｳｴｵﾔﾕﾖﾂｶ", VB2.KanaS2D("ｧｨｩｪｫｬｭｮｯｶ"))
+        Assert.Equal("DCBA", VB2.MkL(&H41424344UI))
+    End Sub
+
+    <Fact>
+    Public Sub TEXTCodec_RoundTripsAndRejectsForeignText()
+        Dim secret = TEXTCodec.EncryptString("杭データ 123")
+        Assert.NotEqual("杭データ 123", secret)
+        Assert.Equal("杭データ 123", TEXTCodec.DecryptString(secret))
+        Assert.ThrowsAny(Of Exception)(Function() TEXTCodec.DecryptString("not base64!"))
+        Assert.ThrowsAny(Of Exception)(Function() TEXTCodec.DecryptString(Convert.ToBase64String(New Byte(15) {})))
+    End Sub
+
+    <Fact>
+    Public Sub Settings_SaveThenLoadInHomeFolder()
+        Dim home = UseTempHome()
+        Assert.StartsWith(home, Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData))
+        Assert.ThrowsAny(Of Exception)(Function() Settings.Load())
+
+        Settings.CreateSettingFolder()
+        Settings.Save(New Settings With {.Theme = "Office2016Black", .杭情報確認 = True, .C1Ribbon_Main_Minimized = True,
+                                         .C1Ribbon_Main_QAT_Items = New List(Of String) From {"RibbonButton初期表示"}})
+        Dim loaded = Settings.Load()
+        Assert.Equal("Office2016Black", loaded.Theme)
+        Assert.True(loaded.杭情報確認)
+        Assert.True(loaded.C1Ribbon_Main_Minimized)
+        Assert.Equal({"RibbonButton初期表示"}, loaded.C1Ribbon_Main_QAT_Items)
+    End Sub
+
+End Class
