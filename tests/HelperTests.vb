@@ -3,6 +3,11 @@ Imports YFIND
 ''' <summary>Y29: the helpers the jobs rest on.</summary>
 Public Class HelperTests
 
+    ''' <summary>Before any test method is compiled: Mono may run Settings' Shared initialisers then.</summary>
+    Public Sub New()
+        UseTempHome()
+    End Sub
+
     <Fact>
     Public Sub VB2_ByteFunctionsCountShiftJisBytes()
         Assert.Equal(5, VB2.LenB("AあｱB"))
@@ -32,8 +37,7 @@ Public Class HelperTests
 
     <Fact>
     Public Sub Settings_SaveThenLoadInHomeFolder()
-        Dim home = UseTempHome()
-        Assert.StartsWith(home, Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData))
+        Assert.StartsWith(UseTempHome(), Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData))
         Assert.ThrowsAny(Of Exception)(Function() Settings.Load())
 
         Settings.CreateSettingFolder()
