@@ -157,6 +157,7 @@ Namespace C1.Win.Ribbon
         Friend ReadOnly Menu As New ContextMenuStrip
 
         Public Sub New()
+            SetStyle(ControlStyles.ResizeRedraw, True)
             Dock = DockStyle.Top
             Height = HeaderH + BodyH
             Tabs = New RibbonItemCollection(Sub() If m_Built Then Rebuild())
@@ -295,6 +296,7 @@ Namespace C1.Win.Ribbon
 
         Protected Overrides Sub OnLayout(e As LayoutEventArgs)
             MyBase.OnLayout(e)
+            If m_Qat Is Nothing Then Return
             Dim y = 0
             Dim qatShown = m_Qat.Items.Count > 0
             If qatShown AndAlso Not m_Qat.BelowRibbon Then m_QatBar.SetBounds(0, y, Width, QatH) : y += QatH

@@ -88,6 +88,13 @@ Namespace C1.Win.Ribbon
             Return New ItemLabel(Me)
         End Function
 
+        ''' <summary>The text of the item's button on the quick-access bar.</summary>
+        Friend Overridable ReadOnly Property ButtonText As String
+            Get
+                Return m_Text
+            End Get
+        End Property
+
         ''' <summary>What a click on the item's quick-access button does.</summary>
         Friend Overridable Sub PerformClick(source As Control)
         End Sub
@@ -217,7 +224,7 @@ Namespace C1.Win.Ribbon
 
         ''' <summary>Drops the visible entries down under the given control.</summary>
         Friend Sub ShowDropDown(anchor As Control)
-            Dim menu As New ContextMenuStrip
+            Dim menu As New ContextMenuStrip With {.Font = anchor.Font}
             For Each entry In Items.Where(Function(it) it.Visible)
                 Dim chosen = entry
                 Dim mi As New ToolStripMenuItem(If(entry.Text = "", " ", entry.Text), entry.Picture(16), Sub() Choose(chosen))
@@ -235,6 +242,12 @@ Namespace C1.Win.Ribbon
         Friend Overrides Sub PerformClick(source As Control)
             If source IsNot Nothing Then ShowDropDown(source)
         End Sub
+
+        Friend Overrides ReadOnly Property ButtonText As String
+            Get
+                Return m_Label
+            End Get
+        End Property
     End Class
 
     Public Class RibbonTrackBar
@@ -301,10 +314,11 @@ Namespace C1.Win.Ribbon
         Private m_Init, m_Built As Boolean
 
         Public Sub New()
-            Dock = DockStyle.Bottom
-            Height = 24
             LeftPaneItems = New RibbonItemCollection(Sub() If m_Built Then Rebuild())
             RightPaneItems = New RibbonItemCollection(Sub() If m_Built Then Rebuild())
+            SetStyle(ControlStyles.ResizeRedraw, True)
+            Dock = DockStyle.Bottom
+            Height = 24
         End Sub
 
         Public ReadOnly Property LeftPaneItems As RibbonItemCollection
@@ -389,7 +403,7 @@ Namespace C1.Win.Ribbon
         End Sub
 
         Public Sub Sync() Implements IItemView.Sync
-            Text = m_Item.Text
+            Text = m_Item.ButtonText
             Image = m_Item.Picture(If(m_Large, 32, 16))
             TextImageRelation = If(Not m_Large, System.Windows.Forms.TextImageRelation.ImageBeforeText,
                                    If(m_Item.TextImageRelation = C1.Win.Ribbon.TextImageRelation.TextAboveImage,
@@ -475,16 +489,13 @@ Namespace C1.Win.Ribbon
             TickStyle = TickStyle.None
             Margin = Padding.Empty
             Size = New Size(120, RowH)
+            ' Mono's TrackBar raises ValueChanged without calling OnValueChanged.
+            AddHandler ValueChanged, Sub() m_Item.Value = Value
         End Sub
 
         Public Sub Sync() Implements IItemView.Sync
             SetRange(m_Item.Minimum, m_Item.Maximum)
             Value = Math.Max(Minimum, Math.Min(Maximum, m_Item.Value))
-        End Sub
-
-        Protected Overrides Sub OnValueChanged(e As EventArgs)
-            MyBase.OnValueChanged(e)
-            m_Item.Value = Value
         End Sub
     End Class
 
@@ -573,6 +584,7 @@ Namespace C1.Win.Ribbon
 
         Public Sub New(group As RibbonGroup, ribbon As C1Ribbon)
             m_Group = group
+            SetStyle(ControlStyles.ResizeRedraw, True)
             Height = PanelH
             Margin = New Padding(0, 2, 0, 0)
             For Each it In group.Items
