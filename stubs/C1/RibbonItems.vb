@@ -75,7 +75,12 @@ Namespace C1.Win.Ribbon
         Friend Function NewView(kind As ViewKind, ribbon As C1Ribbon) As Control
             Dim v = If(kind = ViewKind.Qat, New ItemButton(Me, False), CreateView(kind, ribbon))
             v.Tag = Me
-            If ribbon IsNot Nothing Then v.ContextMenuStrip = ribbon.Menu
+            If ribbon IsNot Nothing Then
+                v.ContextMenuStrip = ribbon.Menu
+                For Each c As Control In v.Controls
+                    c.ContextMenuStrip = ribbon.Menu
+                Next
+            End If
             Views.Add(v)
             AddHandler v.Disposed, Sub() Views.Remove(v)
             v.Visible = m_Visible
@@ -232,6 +237,7 @@ Namespace C1.Win.Ribbon
                 mi.Enabled = entry.Enabled
                 menu.Items.Add(mi)
             Next
+            AddHandler menu.Closed, Sub() anchor.BeginInvoke(New Action(AddressOf menu.Dispose))
             menu.Show(anchor, 0, anchor.Height)
         End Sub
 
