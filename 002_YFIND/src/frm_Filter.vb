@@ -19,8 +19,7 @@ Public Class frm_Filter
         Dim 施工日時 As List(Of Date) = f_main.m_YF_Model.杭.
             Where(Function(pile) f_main.Get施工済み(pile)).
             SelectMany(Function(pile) pile.施工データ.Select(Function(result) result.日時)).
-            Select(Function(s) If(IsDate(s), CDate(s), CType(Nothing, Date?))).
-            Where(Function(d) d.HasValue).Select(Function(d) d.Value).ToList()
+            Where(Function(s) IsDate(s)).Select(Function(s) CDate(s)).ToList()
         If 施工日時.Count > 0 Then
             dtp_開始日.Value = 施工日時.Min.Date
             dtp_終了日.Value = 施工日時.Max.Date
