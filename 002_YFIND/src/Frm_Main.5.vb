@@ -306,7 +306,7 @@ Partial Public Class frm_main
 			Dim Rows As List(Of Integer) = Enumerable.Range(0, piles.Count).ToList()
 			' Column 0 equal to 1 marks a row as displayed. Column 1 is read as a checkbox only
 			' when its editor is a CheckBoxEditor.
-			Dim 対象_実績表示 As List(Of Boolean) = Rows.Select(Function(Row) sht_杭一覧.Item(0, Row).Value = 1).ToList()
+			Dim 対象_実績表示 As List(Of Boolean) = Rows.Select(Function(Row) CBool(sht_杭一覧.Item(0, Row).Value = 1)).ToList()
 			Dim 対象_チェック As List(Of Boolean) = Rows.Select(Function(Row) TypeOf sht_杭一覧.Item(1, Row).Editor Is CheckBoxEditor).ToList()
 			' Only piles shown in 計画と実績 or 実績のみ count. In the plan-only modes, no pile passes this
 			' filter.

@@ -54,7 +54,7 @@ Public Class frm_PileInfo
         sht_Pile.Redraw = False
         sht_Pile.MaxRows = 0
         sht_Pile.MaxRows = f_main.m_YF_Model.杭.Count
-        For Each data In f_main.m_YF_Model.杭.Select(Function(pile, Row) New With {pile, Row})
+        For Each data As Object In f_main.m_YF_Model.杭.Select(Function(pile, Row) New With {pile, Row})
             With sht_Pile
                 .Item(0, data.Row).Text = f_main.Get号棟(data.pile)
                 .Item(1, data.Row).Text = f_main.Get杭番(data.pile)

@@ -390,7 +390,7 @@ Partial Public Class frm_main
 
     Private Sub CivilMode()
         ' After the first call no 号棟 text is left, so a second call changes nothing.
-        sht_杭一覧.ColumnHeaders(1).Caption = sht_杭一覧.ColumnHeaders(1).Caption.Replace("号棟", "区分")
+        sht_杭一覧.ColumnHeaders(2).Caption = sht_杭一覧.ColumnHeaders(2).Caption.Replace("号棟", "区分")
         RibbonCheckBox区分を表示.Text = RibbonCheckBox区分を表示.Text.Replace("号棟", "区分")
         f_Colors.rdo_NumberColor.Text = f_Colors.rdo_NumberColor.Text.Replace("号棟", "区分")
     End Sub
