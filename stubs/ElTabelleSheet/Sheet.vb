@@ -346,6 +346,16 @@ Namespace GrapeCity.Win.ElTabelleSheet
             Grid.ContextMenuStrip = ContextMenuStrip
         End Sub
 
+        ''' <summary>Mono's DrawToBitmap paints no child controls, so the sheet paints its grid under it.</summary>
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            If Grid.Width <= 0 OrElse Grid.Height <= 0 Then Return
+            Using b As New Bitmap(Grid.Width, Grid.Height)
+                Grid.DrawToBitmap(b, New Rectangle(0, 0, Grid.Width, Grid.Height))
+                e.Graphics.DrawImage(b, Grid.Location)
+            End Using
+        End Sub
+
         Protected Overrides Sub OnGotFocus(e As EventArgs)
             MyBase.OnGotFocus(e)
             Grid.Focus()
