@@ -378,8 +378,8 @@ Partial Public Class frm_main
     Private Sub tmr_倍率_回転角_Tick(sender As Object, e As EventArgs) Handles tmr_倍率_回転角.Tick
         Dim p = Cursor.Position
         Dim tuple = {
-            Tuple.Create(Of NumericUpDown, Panel, Boolean, Panel)(nud_倍率, pnl_倍率, m_trk_倍率_Drag, pnl_回転角),
-            Tuple.Create(Of NumericUpDown, Panel, Boolean, Panel)(nud_回転角, pnl_回転角, m_trk_回転角_Drag, pnl_倍率)
+            System.Tuple.Create(Of NumericUpDown, Panel, Boolean, Panel)(nud_倍率, pnl_倍率, m_trk_倍率_Drag, pnl_回転角),
+            System.Tuple.Create(Of NumericUpDown, Panel, Boolean, Panel)(nud_回転角, pnl_回転角, m_trk_回転角_Drag, pnl_倍率)
         }
         For Each elm In tuple
             Dim nud As NumericUpDown = elm.Item1

@@ -118,7 +118,7 @@ Partial Public Class frm_main
         GL.Enable(EnableCap.DepthTest) '深度テストを有効にする
         GL.DepthFunc(DepthFunction.Lequal) '深度テストの比較関数 これ以下なら描画
         GL.Enable(EnableCap.Blend)  'ブレンディング有効化
-        GL.BlendFunc(BlendingFactor.SrcAlpha, BlendingFactor.OneMinusSrcAlpha)
+        GL.BlendFunc(BlendingFactorSrc.SrcAlpha, BlendingFactorDest.OneMinusSrcAlpha)
         GL.Enable(EnableCap.CullFace) 'CullingBuckFace使用
         GL.CullFace(CullFaceMode.Back) 'CullingBuckFace使用
         GL.FrontFace(FrontFaceDirection.Ccw) 'CullingBuckFace使用
@@ -153,7 +153,7 @@ Partial Public Class frm_main
 
         Dim BgClr As Color = If(clr.R = 255 And clr.G = 255 And clr.B = 255, Color.Black, Color.White)
 
-        Using g = Graphics.FromImage(bmp)
+        Using g = Drawing.Graphics.FromImage(bmp)
             g.FillRectangle(New SolidBrush(BgClr), 0, 0, bmp.Width, bmp.Height)
             Dim targetSf As New StringFormat
             targetSf.Alignment = StringAlignment.Center
@@ -164,7 +164,7 @@ Partial Public Class frm_main
 
                 Dim bmp2 As New Bitmap(defWidth * defaultLen, defHeight)
 
-                Using drw = Graphics.FromImage(bmp2)
+                Using drw = Drawing.Graphics.FromImage(bmp2)
                     drw.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
 
                     Dim font As New Font("ＭＳ ゴシック", defSize)

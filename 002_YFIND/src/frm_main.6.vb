@@ -99,7 +99,7 @@ Partial Public Class frm_main
             Dim texture_number = m_strTextureAtlas_Number
             Dim tex_number_lenB = LenB(texture_number)
 
-            GL.BindTexture(TextureTarget.Texture2D, m_intTextureAtlas_Number)
+            GL.BindTexture(TextureTarget.Texture2D, CInt(m_intTextureAtlas_Number))
             GL.Disable(EnableCap.Lighting)
             GL.Enable(EnableCap.Texture2D)
             GL.Enable(EnableCap.AlphaTest)
@@ -182,7 +182,7 @@ Partial Public Class frm_main
             Dim texture_dep = m_strTextureAtlas_Depth
             Dim tex_depth_lenB = LenB(texture_dep)
 
-            GL.BindTexture(TextureTarget.Texture2D, m_intTextureAtlas_Depth)
+            GL.BindTexture(TextureTarget.Texture2D, CInt(m_intTextureAtlas_Depth))
             GL.Disable(EnableCap.Lighting)
             GL.Enable(EnableCap.Texture2D)
             GL.Enable(EnableCap.AlphaTest)

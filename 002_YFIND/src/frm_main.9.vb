@@ -364,7 +364,7 @@ Partial Public Class frm_main
                 Set杭一覧_表示(0)
 
                 'その他のタブを全部閉じる
-                For Each tab In {tab_杭一覧, tab_項目}
+                For Each tab As Control In {tab_杭一覧, tab_項目}
                     ' A tab whose containing form is not this one sits in a separate window. That
                     ' window is closed.
                     Dim frm As Form = tab.FindForm()
