@@ -7,10 +7,10 @@ Public Class frm_DisplaySettings
     ''' </summary>
     Public Sub New(ByVal f_main As frm_main)
 
-        InitializeComponent()
-
-        ' InitializeComponent() 呼び出しの後で初期化を追加します。
+        ' Set before InitializeComponent: under Mono adding the designer's tab pages already selects
+        ' one and runs tbc_設定_SelectedIndexChanged, which reads f_main.
         Me.f_main = f_main
+        InitializeComponent()
 
     End Sub
 
