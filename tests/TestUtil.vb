@@ -59,4 +59,14 @@ Public Module TestUtil
         Xdo("mousemove --sync " & p.X & " " & p.Y)
     End Sub
 
+    ''' <summary>The names of the shown windows whose name matches the (ASCII) pattern.</summary>
+    Public Function WindowNames(pattern As String) As List(Of String)
+        Dim names As New List(Of String)
+        Using p = Process.Start(New ProcessStartInfo("xdotool", "search --onlyvisible --name """ & pattern & """ getwindowname %@") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            names.AddRange(p.StandardOutput.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries))
+            p.WaitForExit()
+        End Using
+        Return names
+    End Function
+
 End Module
