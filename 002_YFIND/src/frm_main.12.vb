@@ -217,12 +217,12 @@ Partial Public Class frm_main
 
 #Region "画像"
 
-    ''' <summary>表示中の3Dビューの画像(GL.ReadPixelsで読み、上下を戻す)</summary>
+    ''' <summary>表示中の3Dビューの画像(最後に描いた後バッファをGL.ReadPixelsで読み、上下を戻す。Mesaでは前バッファは空で読める)</summary>
     Private Function MakeBitmap_glc_3D() As Bitmap
         glc_3D.MakeCurrent()
         Dim img As New Bitmap(glc_3D.Width, glc_3D.Height, Imaging.PixelFormat.Format32bppArgb)
         Dim data = img.LockBits(New Rectangle(0, 0, img.Width, img.Height), Imaging.ImageLockMode.WriteOnly, Imaging.PixelFormat.Format32bppArgb)
-        GL.ReadBuffer(ReadBufferMode.Front)
+        GL.ReadBuffer(ReadBufferMode.Back)
         GL.ReadPixels(0, 0, img.Width, img.Height, OpenTK.Graphics.OpenGL.PixelFormat.Bgra, PixelType.UnsignedByte, data.Scan0)
         img.UnlockBits(data)
         img.RotateFlip(RotateFlipType.RotateNoneFlipY)
