@@ -134,7 +134,7 @@ Partial Public Class frm_main
         Try
             Dim img As Bitmap = MakeBitmap_glc_3D()
             Clipboard.SetImage(img)
-            img.Dispose()
+            ' Monoのクリップボードはこの画像そのものを持つので、ここで破棄しない
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
