@@ -58,9 +58,9 @@ Public Class PrintPreviewFormSetting
             For Each pszp As PaperSize In pss
                 Dim item As New ComboBoxItem(Of PaperSize)(pszp.PaperName, pszp)
                 cbo_用紙サイズ.Items.Add(item)
-                ' Matching is by Kind only, so with several custom sizes the last one listed is
-                ' selected. If none matches, nothing is selected.
-                If pszp.Kind = ps.Kind Then
+                ' Custom sizes all share one Kind, so the name must match too. If none matches,
+                ' nothing is selected.
+                If pszp.Kind = ps.Kind And pszp.PaperName = ps.PaperName Then
                     cbo_用紙サイズ.SelectedItem = item
                 End If
             Next
