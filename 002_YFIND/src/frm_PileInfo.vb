@@ -103,7 +103,7 @@ Public Class frm_PileInfo
             Dim empColor = Color.FromArgb(f_main.m_YF_Model.設定.EmpColor)
 
             For Each keyItem In keys
-                sht_Info.Merge(New Range(2 + keyItem.ColPlus, i, 4, i))
+                sht_Info.Merge(New Range(2 + keyItem.ColPlus, i, 4 + keyItem.ColPlus, i))
                 sht_Info(2 + keyItem.ColPlus, i).Text = "空掘"
                 With sht_Info(2 + keyItem.ColPlus, i).Font
                     sht_Info(2 + keyItem.ColPlus, i).Font = New Font(.Name, .Size - 1)
