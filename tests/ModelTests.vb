@@ -65,8 +65,8 @@ Public Class ModelTests
         Dim portName = "YFIND-test-" & Process.GetCurrentProcess().Id
         Dim channel = New IpcChannel(New Hashtable From {{"name", portName}, {"portName", portName}}, Nothing, Nothing)
         ChannelServices.RegisterChannel(channel, False)
+        Dim server = New RemoteObjectYFIND()
         Try
-            Dim server = New RemoteObjectYFIND()
             Dim opened As RemoteObjectYFIND.OpenEventArgs = Nothing
             Dim killed = False
             AddHandler server.OpenEvent, Sub(e) opened = e
@@ -95,6 +95,7 @@ Public Class ModelTests
             client.Kill()
             Assert.True(killed)
         Finally
+            RemotingServices.Disconnect(server)
             ChannelServices.UnregisterChannel(channel)
         End Try
     End Sub
