@@ -507,6 +507,11 @@ Namespace GrapeCity.Win.ElTabelleSheet
             _sheet.OnLeaveEdit()
         End Sub
 
+        ''' <summary>A right click keeps the selection, which the context menu then acts on.</summary>
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            If e.Button <> MouseButtons.Right Then MyBase.OnMouseDown(e)
+        End Sub
+
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
             _sheet.OnGridKeyDown(e)
             If Not e.Handled Then MyBase.OnKeyDown(e)
