@@ -359,7 +359,7 @@ Check:
                     ' Spreads the seven default colours evenly from 0 up to the item's default
                     ' maximum. With a maximum of 600 the values are 0, 100, 200 … 600. An item
                     ' missing from the Select keeps maxValue 0 and gets seven zeros.
-                    dataList.Add(New YFIND_Model.YFINDSettings.Data(colors(iRow).ToArgb, CInt(minValue + ((maxValue - minValue) * iRow / (colors.Count - 1)))))
+                    dataList.Add(New YFIND_Model.YFINDSettings.Data(CInt(minValue + ((maxValue - minValue) * iRow / (colors.Count - 1))), colors(iRow).ToArgb))
                 Next
 
                 usc.Initialize(dataList.ToArray)
