@@ -149,6 +149,8 @@ Partial Public Class frm_main
         If f_DisplaySettings.ShowDialog() = Windows.Forms.DialogResult.OK Then
             SetEnabled_Loading(False)
             f_DisplaySettings.Get_Settings()
+            cbo_項目1.SelectedItem = ro_Items(m_YF_Model.設定.表示項目切替_色) : Set_項目1()
+            cbo_項目2.SelectedItem = ro_Items(m_YF_Model.設定.表示項目切替_縞) : Set_項目2()
             Enabled = False
             Cursor = Cursors.WaitCursor
             DrawGradation()
@@ -386,8 +388,8 @@ Partial Public Class frm_main
 #Region "項目1.2"
     Private Sub cbo_項目_MouseWheel(sender As Object, e As MouseEventArgs) Handles cbo_項目2.MouseWheel, cbo_項目1.MouseWheel
         ' Marking the wheel event handled stops scrolling over a combo from changing the item.
-        ' Such a change would otherwise mark the settings as pending.
-        CType(e, HandledMouseEventArgs).Handled = True
+        ' Such a change would otherwise mark the settings as pending. Mono passes plain MouseEventArgs.
+        If TypeOf e Is HandledMouseEventArgs Then CType(e, HandledMouseEventArgs).Handled = True
     End Sub
 
 #Region "項目1"
