@@ -38,6 +38,8 @@ Public Class HelperTests
     <Fact>
     Public Sub Settings_SaveThenLoadInHomeFolder()
         Assert.StartsWith(UseTempHome(), Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData))
+        ' A main window closed by an earlier test may have written the file already.
+        File.Delete(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Y-FIND", "Settings", "Setting.xml"))
         Assert.ThrowsAny(Of Exception)(Function() Settings.Load())
 
         Settings.CreateSettingFolder()
