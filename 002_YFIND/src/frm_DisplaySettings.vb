@@ -385,7 +385,7 @@ Check:
         If sender.Checked Then grp_RGB.Enabled = True
     End Sub
 
-    Private Sub tbc_設定_SelectedIndexChanged(sender As Object, e As EventArgs) Handles tbc_設定.ControlAdded, tbc_設定.SelectedIndexChanged
+    Private Sub tbc_設定_SelectedIndexChanged(sender As Object, e As EventArgs) Handles tbc_設定.ControlAdded, tbc_設定.SelectedIndexChanged, tbc_設定.HandleCreated
         Call Set_TrackBar_PileColor()
         If tbc_設定.SelectedTab IsNot Nothing Then
             For Each usc In tbc_設定.SelectedTab.Controls.OfType(Of usc_DisplaySettings)()
