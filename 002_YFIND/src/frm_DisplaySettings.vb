@@ -359,7 +359,7 @@ Check:
                     ' Spreads the seven default colours evenly from 0 up to the item's default
                     ' maximum. With a maximum of 600 the values are 0, 100, 200 … 600. An item
                     ' missing from the Select keeps maxValue 0 and gets seven zeros.
-                    dataList.Add(New YFIND_Model.YFINDSettings.Data(colors(iRow).ToArgb, CInt(minValue + ((maxValue - minValue) * iRow / (colors.Count - 1)))))
+                    dataList.Add(New YFIND_Model.YFINDSettings.Data(CInt(minValue + ((maxValue - minValue) * iRow / (colors.Count - 1))), colors(iRow).ToArgb))
                 Next
 
                 usc.Initialize(dataList.ToArray)
@@ -385,7 +385,7 @@ Check:
         If sender.Checked Then grp_RGB.Enabled = True
     End Sub
 
-    Private Sub tbc_設定_SelectedIndexChanged(sender As Object, e As EventArgs) Handles tbc_設定.ControlAdded, tbc_設定.SelectedIndexChanged
+    Private Sub tbc_設定_SelectedIndexChanged(sender As Object, e As EventArgs) Handles tbc_設定.ControlAdded, tbc_設定.SelectedIndexChanged, tbc_設定.HandleCreated
         Call Set_TrackBar_PileColor()
         If tbc_設定.SelectedTab IsNot Nothing Then
             For Each usc In tbc_設定.SelectedTab.Controls.OfType(Of usc_DisplaySettings)()
