@@ -11,11 +11,32 @@ Imports YFIND
 ''' Y2: the program started without a file shows what the sending program sends over IPC, with its
 ''' flags. Y26: the on-screen keyboard in touch mode. Y25: the update check at start with a file.
 ''' </summary>
-Public Class IpcTests
+Public Class IpcTests : Implements IDisposable
+
+    ''' <summary>The settings files of the shared test home as they were: closing a session saves them.</summary>
+    Private ReadOnly _settingFiles As New Dictionary(Of String, Byte())
 
     Public Sub New()
         UseTempHome()
+        For Each f In SettingFiles()
+            _settingFiles(f) = File.ReadAllBytes(f)
+        Next
     End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f In SettingFiles().Where(Function(x) Not _settingFiles.ContainsKey(x))
+            File.Delete(f)
+        Next
+        For Each kv In _settingFiles
+            File.WriteAllBytes(kv.Key, kv.Value)
+        Next
+    End Sub
+
+    Private Shared Function SettingFiles() As List(Of String)
+        Dim root = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Y-FIND")
+        Return {"Settings", "DataSettings"}.Select(Function(d) Path.Combine(root, d)).Where(Function(d) Directory.Exists(d)).
+            SelectMany(Function(d) Directory.GetFiles(d)).ToList()
+    End Function
 
     ''' <summary>Y2 as a user runs it: YFIND.exe without a file, then the sending program (YLINK.exe).</summary>
     <Fact>
@@ -46,6 +67,7 @@ Public Class IpcTests
         Using s As New YfindSession()
             s.Open(YfindSession.Sample(), civil:=True, touch:=True, light:=True, sound:=True)
             Dim m = s.Main
+            m.C1Ribbon_Main.Minimized = False  ' the user settings of other tests may have folded it
             Assert.Empty(s.Messages)
             Assert.False(m.f_Starting.Visible)
             Assert.Equal("Y-FIND  現場名：サンプル現場 地盤改良工事", m.Text)
@@ -71,7 +93,7 @@ Public Class IpcTests
         End Using
 
         Dim bad = YfindSession.Sample()
-        bad.現場 = Nothing
+        bad.杭.Add(Nothing)  ' a pile sent as null
         Dim userSettings = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Y-FIND", "Settings", "Setting.xml")
         Dim logFile = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Y-FIND", "Log", Date.Now.ToString("yyyy-MM-dd") & ".log")
         Using s As New YfindSession()
@@ -153,7 +175,7 @@ Public Class IpcTests
             Using yfind = StartMono("YFIND.exe", """" & yfindz & """", home, "http://127.0.0.1:" & server.Port & "/")
                 Try
                     Assert.True(PumpUntil(Function() WindowNames("^Y-FIND.+").Count > 0, 60000))  ' Y-FINDバージョン更新
-                    Xdo("search --onlyvisible --name ""^Y-FIND.+"" windowfocus --sync key Return")
+                    Xdo("search --onlyvisible --name ""^OK$"" mousemove --sync --window %1 10 10 click 1")  ' its OK
                     Assert.True(PumpUntil(Function() yfind.HasExited, 60000))
                     Assert.True(PumpUntil(Function() IO.File.Exists(marker), 30000))
                     Assert.Equal("/silent", IO.File.ReadAllText(marker))

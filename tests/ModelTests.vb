@@ -94,6 +94,7 @@ Public Class ModelTests
             Assert.False(killed)
             client.Kill()
             Assert.True(killed)
+            RemotingServices.Disconnect(server)  ' frees the URI for the program's own remote object
         Finally
             ChannelServices.UnregisterChannel(channel)
         End Try
