@@ -38,6 +38,8 @@ Public Class HelperTests
     <Fact>
     Public Sub Settings_SaveThenLoadInHomeFolder()
         Assert.StartsWith(UseTempHome(), Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData))
+        Dim saved = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Y-FIND", "Settings", "Setting.xml")
+        If File.Exists(saved) Then File.Delete(saved)  ' the main window saves it on close in tests run before this one
         Assert.ThrowsAny(Of Exception)(Function() Settings.Load())
 
         Settings.CreateSettingFolder()
