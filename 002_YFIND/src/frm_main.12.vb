@@ -222,7 +222,7 @@ Partial Public Class frm_main
         glc_3D.MakeCurrent()
         Dim img As New Bitmap(glc_3D.Width, glc_3D.Height, Imaging.PixelFormat.Format32bppArgb)
         Dim data = img.LockBits(New Rectangle(0, 0, img.Width, img.Height), Imaging.ImageLockMode.WriteOnly, Imaging.PixelFormat.Format32bppArgb)
-        GL.ReadBuffer(ReadBufferMode.Front)
+        GL.ReadBuffer(ReadBufferMode.Back)
         GL.ReadPixels(0, 0, img.Width, img.Height, OpenTK.Graphics.OpenGL.PixelFormat.Bgra, PixelType.UnsignedByte, data.Scan0)
         img.UnlockBits(data)
         img.RotateFlip(RotateFlipType.RotateNoneFlipY)

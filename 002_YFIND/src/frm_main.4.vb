@@ -225,7 +225,7 @@ Partial Public Class frm_main
             showData = Enumerable.Range(0, ds_項目.Count - 1) _
                .Select(Function(index) ds_項目(index)) _
                .Where(Function(data)
-                          If data.ItemValue < value Then
+                          If data.ItemValue >= value Then
                               Return True
                           Else
                               Return False

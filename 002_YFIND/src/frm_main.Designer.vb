@@ -597,7 +597,7 @@ Partial Class frm_main
         Me.nud_倍率.Name = "nud_倍率"
         Me.nud_倍率.Size = New System.Drawing.Size(72, 25)
         Me.nud_倍率.TabIndex = 57
-        Me.nud_倍率.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.nud_倍率.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
         Me.C1ThemeController1.SetTheme(Me.nud_倍率, "(default)")
         Me.nud_倍率.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
@@ -610,7 +610,7 @@ Partial Class frm_main
         Me.nud_回転角.Name = "nud_回転角"
         Me.nud_回転角.Size = New System.Drawing.Size(72, 25)
         Me.nud_回転角.TabIndex = 58
-        Me.nud_回転角.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.nud_回転角.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
         Me.C1ThemeController1.SetTheme(Me.nud_回転角, "(default)")
         '
         'glc_3D
