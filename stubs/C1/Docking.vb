@@ -112,6 +112,13 @@ Namespace C1.Win.C1Command
             If TypeOf e.Control Is C1DockingTab Then e.Control.Dock = DockStyle.Fill
         End Sub
 
+        ''' <summary>Put on another parent, the dock goes behind its new siblings, as an added control
+        ''' does in WinForms (Mono leaves the moved window on top of them).</summary>
+        Protected Overrides Sub OnParentChanged(e As EventArgs)
+            MyBase.OnParentChanged(e)
+            If Parent IsNot Nothing AndAlso IsHandleCreated Then BeginInvoke(New Action(AddressOf SendToBack))
+        End Sub
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
