@@ -22,6 +22,13 @@ Namespace C1.Win.Ribbon
     Public Class C1RibbonForm
         Inherits Form
         Public Property BackgroundColor As Color
+
+        ''' <summary>Mono's form lays out no docked parts while AutoSize is set (the ribbon at the top,
+        ''' the rest filling): they are laid out here.</summary>
+        Protected Overrides Sub OnLayout(levent As LayoutEventArgs)
+            MyBase.OnLayout(levent)
+            If AutoSize Then LayoutEngine.Layout(Me, levent)
+        End Sub
     End Class
 
     ''' <summary>Tool-tip look the designer sets; kept as given.</summary>

@@ -15,7 +15,7 @@ Public Class GLControl : Inherits UserControl
 
     Public Sub New()
         ' 背景はGLの描画で覆うので、WinFormsには塗らせない
-        SetStyle(ControlStyles.Opaque Or ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint, True)
+        SetStyle(ControlStyles.Opaque Or ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.ResizeRedraw, True)
         DoubleBuffered = False
     End Sub
 
@@ -68,7 +68,9 @@ Public Class GLControl : Inherits UserControl
     End Sub
 
     Protected Overrides Sub OnResize(e As EventArgs)
-        If _context IsNot Nothing Then _context.Update(_windowInfo)
+        ' Mesaの描画バッファは入れ替え(Swap)の後にウィンドウの大きさを読み直すので、ここで一度入れ替えておく
+        ' (次の描画はResizeRedrawで新しい大きさのバッファに行われる)
+        If _context IsNot Nothing Then _context.Update(_windowInfo) : MakeCurrent() : SwapBuffers()
         MyBase.OnResize(e)
     End Sub
 
