@@ -573,7 +573,9 @@ Partial Public Class frm_main
         Cursor = Cursors.WaitCursor
         Try
             ' ファイルを開く
-            System.Diagnostics.Process.Start(IO.Path.Combine(Application.StartupPath, "Y-FIND操作説明書.pdf"))
+            ' Unix の Mono は文書を既定のアプリに渡さないため、デスクトップの xdg-open で開く
+            Dim manual As String = IO.Path.Combine(Application.StartupPath, "Y-FIND操作説明書.pdf")
+            If Environment.OSVersion.Platform = PlatformID.Unix Then System.Diagnostics.Process.Start("xdg-open", """" & manual & """") Else System.Diagnostics.Process.Start(manual)
         Catch
 
         End Try
