@@ -38,6 +38,7 @@ Public Class HelperTests
     <Fact>
     Public Sub Settings_SaveThenLoadInHomeFolder()
         Assert.StartsWith(UseTempHome(), Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData))
+        File.Delete(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Y-FIND", "Settings", "Setting.xml"))
         Assert.ThrowsAny(Of Exception)(Function() Settings.Load())
 
         Settings.CreateSettingFolder()
