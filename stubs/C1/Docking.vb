@@ -116,7 +116,7 @@ Namespace C1.Win.C1Command
         ''' does in WinForms (Mono leaves the moved window on top of them).</summary>
         Protected Overrides Sub OnParentChanged(e As EventArgs)
             MyBase.OnParentChanged(e)
-            If Parent IsNot Nothing AndAlso IsHandleCreated Then BeginInvoke(New Action(AddressOf SendToBack))
+            If Parent IsNot Nothing AndAlso IsHandleCreated Then BeginInvoke(New Action(Sub() If Not IsDisposed Then SendToBack()))
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
