@@ -94,6 +94,7 @@ Public Class ModelTests
             Assert.False(killed)
             client.Kill()
             Assert.True(killed)
+            RemotingServices.Disconnect(server)
         Finally
             ChannelServices.UnregisterChannel(channel)
         End Try
