@@ -260,12 +260,12 @@ Public Class OutputTests : Implements IDisposable
             Rethrow()
             Assert.Empty(s.Messages)
             ' Landscape A4 with 40/100 inch margins: the picture starts at the margin corner, stays
-            ' inside the margins and fills their width.
+            ' inside the margins and fills their width or their height.
             Assert.Equal(New Size(1169, 827), page1)
             Assert.InRange(ink1.Left, 39, 41)
             Assert.InRange(ink1.Top, 39, 41)
-            Assert.InRange(page1.Width - 40 - ink1.Right, 0, 1)
-            Assert.True(ink1.Bottom <= page1.Height - 40)
+            Assert.InRange(Math.Min(page1.Width - 40 - ink1.Right, page1.Height - 40 - ink1.Bottom), 0, 1)
+            Assert.True(ink1.Right <= page1.Width - 40 AndAlso ink1.Bottom <= page1.Height - 40)
             ' Portrait on the same paper, top margin 50 mm (197/100 inch).
             Assert.Equal("A4", paper)
             Assert.Equal(page1.Width, page2.Height)

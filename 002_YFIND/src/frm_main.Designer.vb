@@ -1753,7 +1753,7 @@ Partial Class frm_main
         'frm_main
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
-        Me.AutoSize = False
+        Me.AutoSize = True
         Me.BackgroundColor = System.Drawing.Color.Gray
         Me.ClientSize = New System.Drawing.Size(1269, 780)
         Me.Controls.Add(Me.Panel1)
