@@ -39,7 +39,8 @@ Public Class HelperTests
     Public Sub Settings_SaveThenLoadInHomeFolder()
         Assert.StartsWith(UseTempHome(), Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData))
         ' A main window closed by an earlier test may have written the file already.
-        File.Delete(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Y-FIND", "Settings", "Setting.xml"))
+        Dim saved = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Y-FIND", "Settings", "Setting.xml")
+        File.Delete(saved)
         Assert.ThrowsAny(Of Exception)(Function() Settings.Load())
 
         Settings.CreateSettingFolder()
@@ -50,6 +51,8 @@ Public Class HelperTests
         Assert.True(loaded.杭情報確認)
         Assert.True(loaded.C1Ribbon_Main_Minimized)
         Assert.Equal({"RibbonButton初期表示"}, loaded.C1Ribbon_Main_QAT_Items)
+        ' Main windows of later tests would start with these settings.
+        File.Delete(saved)
     End Sub
 
 End Class
