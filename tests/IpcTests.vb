@@ -239,19 +239,6 @@ Public Class IpcTests : Implements IDisposable
         Pump(200)
     End Sub
 
-    Private Shared Function Descendants(root As Control) As IEnumerable(Of Control)
-        Return root.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Descendants(c)))
-    End Function
-
-    ''' <summary>Clicks, with the real pointer, the middle of a sheet cell.</summary>
-    Private Shared Sub ClickCell(sht As GrapeCity.Win.ElTabelleSheet.Sheet, column As Integer, row As Integer)
-        Dim grid = CType(sht.GetType().GetField("Grid", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(sht), DataGridView)
-        Dim r = grid.GetCellDisplayRectangle(column, row, False)
-        Dim p = grid.PointToScreen(New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2))
-        Xdo("mousemove --sync " & p.X & " " & p.Y & " click 1")
-        Pump(200)
-    End Sub
-
     ''' <summary>The colour the screen shows at a point of the control.</summary>
     Private Shared Function ScreenPixel(c As Control, p As Point) As Color
         Using bmp As New Bitmap(1, 1), g = Graphics.FromImage(bmp)

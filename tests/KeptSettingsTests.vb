@@ -1,5 +1,3 @@
-Imports System.IO.Compression
-Imports Newtonsoft.Json
 Imports YFIND
 Imports YFIND_Model
 
@@ -28,12 +26,6 @@ Public Class KeptSettingsTests
         File.Delete(SettingFile)
         File.Delete(SiteFile)
     End Sub
-
-    Private Shared Function ReadYfindz(filePath As String) As YFIND_Model.YFIND
-        Using fs As New FileStream(filePath, FileMode.Open), gz As New GZipStream(fs, CompressionMode.Decompress), sr As New StreamReader(gz)
-            Return JsonConvert.DeserializeObject(Of YFIND_Model.YFIND)(sr.ReadToEnd())
-        End Using
-    End Function
 
     Private Shared Function QatNames(m As frm_main) As String()
         Return m.C1Ribbon_Main.Qat.Items.Select(Function(it) it.Name).ToArray()
@@ -130,7 +122,7 @@ Public Class KeptSettingsTests
                 sid = CStr(s.Call_("Get_SID"))
             End Using
             Assert.StartsWith("S-1-5-21-", sid)
-            Dim saved = ReadYfindz(first)
+            Dim saved = StartTests.ReadYfindz(first)
             Assert.True(saved.設定.chk_ワイヤーフレーム描画)
             Assert.Equal(sid, saved.設定.SID)
             Assert.Equal(10, saved.杭.Count)
@@ -164,7 +156,7 @@ Public Class KeptSettingsTests
                 s.Main.RibbonCheckBox区分を表示.Checked = True
             End Using
             Assert.Equal(siteBefore, File.ReadAllText(SiteFile))
-            Dim saved = ReadYfindz(othersFile)
+            Dim saved = StartTests.ReadYfindz(othersFile)
             Assert.Equal("S-1-5-21-0-0-0-4242", saved.設定.SID)
             Assert.True(saved.設定.chk_号棟描画)
         Finally

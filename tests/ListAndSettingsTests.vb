@@ -20,17 +20,6 @@ Public Class ListAndSettingsTests
         Return s.Main
     End Function
 
-    ''' <summary>Clicks (real X input) the cell; row -1 is the column header.</summary>
-    Private Shared Sub ClickCell(sht As Sheet, col As Integer, row As Integer, Optional button As Integer = 1, Optional keys As String = "")
-        Dim grid = DirectCast(sht.Controls(0), DataGridView)
-        Dim r = grid.GetCellDisplayRectangle(col, row, False)
-        Dim p = grid.PointToScreen(New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2))
-        If keys <> "" Then Xdo("keydown " & keys)
-        Xdo("mousemove " & p.X & " " & p.Y & " click " & button)
-        If keys <> "" Then Xdo("keyup " & keys)
-        Pump(100)
-    End Sub
-
     ''' <summary>Clicks (real X input) the control at the point given in its own coordinates.</summary>
     Private Shared Sub ClickAt(c As Control, x As Integer, y As Integer)
         Dim p = c.PointToScreen(New Point(x, y))

@@ -2,7 +2,6 @@ Imports System.Collections
 Imports System.Runtime.Remoting
 Imports System.Runtime.Remoting.Channels
 Imports System.Runtime.Remoting.Channels.Ipc
-Imports Newtonsoft.Json
 Imports YFIND
 Imports YFIND.Remote
 Imports YFIND_Model
@@ -14,15 +13,6 @@ Public Class ModelTests
     Public Sub New()
         UseTempHome()
     End Sub
-
-    ''' <summary>The sample site of stubs/sample, read as the program reads a .yfindz.</summary>
-    Private Shared Function LoadSample() As YFIND_Model.YFIND
-        Dim dir = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until File.Exists(Path.Combine(dir.FullName, "stubs", "sample", "sample.json"))
-            dir = dir.Parent
-        Loop
-        Return JsonConvert.DeserializeObject(Of YFIND_Model.YFIND)(File.ReadAllText(Path.Combine(dir.FullName, "stubs", "sample", "sample.json")))
-    End Function
 
     ''' <summary>Y23: display settings kept per site.</summary>
     <Fact>
@@ -76,7 +66,7 @@ Public Class ModelTests
 
             Dim client = CType(Activator.GetObject(GetType(RemoteObjectYFIND), "ipc://" & portName & "/RemoteObjectYFIND"), RemoteObjectYFIND)
             Assert.True(client.TaskInitialized)
-            Dim sample = LoadSample()
+            Dim sample = YfindSession.Sample()
             client.Open(New RemoteObjectYFIND.OpenEventArgs With {.YFINDData = sample, .CivilMode = True, .YLINKMode = True, .LightMode = False, .SoundEnable = True})
 
             Assert.NotNull(opened)

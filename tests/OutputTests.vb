@@ -1,9 +1,7 @@
 Imports System.Drawing.Printing
-Imports System.IO.Compression
 Imports System.Reflection
 Imports System.Runtime.ExceptionServices
 Imports C1.Win.Ribbon
-Imports Newtonsoft.Json
 Imports YFIND
 
 ''' <summary>Y14–Y20: save, print, image export, clipboard, version and file information, pile information.</summary>
@@ -29,16 +27,8 @@ Public Class OutputTests : Implements IDisposable
         Return m
     End Function
 
-    Private Shared Sub ClickItem(item As RibbonItem)
-        GetType(RibbonItem).GetMethod("PerformClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(item, {Nothing})
-    End Sub
-
-    Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control).SelectMany(Function(ch) {ch}.Concat(AllControls(ch)))
-    End Function
-
     Private Shared Sub Press(f As Form, text As String)
-        AllControls(f).OfType(Of Button).First(Function(b) b.Text = text).PerformClick()
+        Descendants(f).OfType(Of Button).First(Function(b) b.Text = text).PerformClick()
     End Sub
 
     ''' <summary>
@@ -70,7 +60,7 @@ Public Class OutputTests : Implements IDisposable
     Private Sub SaveDialog(proposed As List(Of String), saveAs As String)
         WhenShown(Function(f) f.Text = "Save As",
                   Sub(f)
-                      Dim name = AllControls(f).OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+                      Dim name = Descendants(f).OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
                       proposed.Add(name.Text)
                       If saveAs Is Nothing Then
                           Press(f, "Cancel")
@@ -97,12 +87,6 @@ Public Class OutputTests : Implements IDisposable
         End Using
     End Function
 
-    Private Shared Function ReadYfindz(filePath As String) As YFIND_Model.YFIND
-        Using fs = File.OpenRead(filePath), gz As New GZipStream(fs, CompressionMode.Decompress), sr As New StreamReader(gz)
-            Return JsonConvert.DeserializeObject(Of YFIND_Model.YFIND)(sr.ReadToEnd())
-        End Using
-    End Function
-
     <Fact>
     Public Sub SaveYfindz_WritesTheCurrentSettingsAndSid_AndReopensTheSame()
         Dim opened = StartTests.WriteYfindz(Model("保存試験"), "save")
@@ -124,7 +108,7 @@ Public Class OutputTests : Implements IDisposable
             sid = CStr(s.Call_("Get_SID"))
         End Using
 
-        Dim written = ReadYfindz(saved & ".yfindz")
+        Dim written = StartTests.ReadYfindz(saved & ".yfindz")
         Assert.False(written.設定.chk_鏡面反射)
         Assert.Equal(9D, written.設定.DataJaggedArray(written.設定.表示項目切替_色)(1).ItemValue)
         Assert.StartsWith("S-1-5-21-", sid)

@@ -19,6 +19,13 @@ Public Class StartTests
         Return filePath
     End Function
 
+    ''' <summary>Reads a .yfindz as the program does.</summary>
+    Public Shared Function ReadYfindz(filePath As String) As YFIND_Model.YFIND
+        Using fs = File.OpenRead(filePath), gz As New GZipStream(fs, CompressionMode.Decompress), sr As New StreamReader(gz)
+            Return JsonConvert.DeserializeObject(Of YFIND_Model.YFIND)(sr.ReadToEnd())
+        End Using
+    End Function
+
     <Fact>
     Public Sub OpenFile_FillsPileListRibbonAndTitle()
         Using s As New YfindSession()

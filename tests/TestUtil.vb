@@ -1,4 +1,7 @@
 Imports System.Diagnostics
+Imports System.Reflection
+Imports C1.Win.Ribbon
+Imports GrapeCity.Win.ElTabelleSheet
 Imports System.Threading
 
 ''' <summary>Helpers shared by the tests: a private home folder, message pumping and real X input.</summary>
@@ -68,5 +71,27 @@ Public Module TestUtil
         End Using
         Return names
     End Function
+
+    ''' <summary>What a click on the ribbon item does (the stand-in's view calls the same).</summary>
+    Public Sub ClickItem(item As RibbonItem)
+        GetType(RibbonItem).GetMethod("PerformClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(item, {Nothing})
+        Pump(50)
+    End Sub
+
+    ''' <summary>The control and every control inside it, at any depth.</summary>
+    Public Function Descendants(root As Control) As IEnumerable(Of Control)
+        Return root.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Descendants(c)))
+    End Function
+
+    ''' <summary>Clicks (real X input) the middle of a sheet cell; row -1 is the column header.</summary>
+    Public Sub ClickCell(sht As Sheet, col As Integer, row As Integer, Optional button As Integer = 1, Optional keys As String = "")
+        Dim grid = DirectCast(sht.Controls(0), DataGridView)
+        Dim r = grid.GetCellDisplayRectangle(col, row, False)
+        Dim p = grid.PointToScreen(New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2))
+        If keys <> "" Then Xdo("keydown " & keys)
+        Xdo("mousemove --sync " & p.X & " " & p.Y & " click " & button)
+        If keys <> "" Then Xdo("keyup " & keys)
+        Pump(200)
+    End Sub
 
 End Module

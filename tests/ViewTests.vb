@@ -58,12 +58,6 @@ Public Class ViewTests
                     $"expected {expected}, got {actual}")
     End Sub
 
-    ''' <summary>What a click on the ribbon item does (the stand-in's view calls the same).</summary>
-    Private Shared Sub ClickItem(item As RibbonItem)
-        GetType(RibbonItem).GetMethod("PerformClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(item, {Nothing})
-        Pump(50)
-    End Sub
-
     ''' <summary>Chooses an entry from a ribbon combo box as its drop-down does.</summary>
     Private Shared Sub Choose(combo As RibbonComboBox, entry As RibbonItem)
         GetType(RibbonComboBox).GetMethod("Choose", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(combo, {entry})
@@ -80,12 +74,6 @@ Public Class ViewTests
         Next
         Xdo($"mouseup {button}")
     End Sub
-
-    Private Shared Function ReadYfindz(filePath As String) As YFIND_Model.YFIND
-        Using fs As New FileStream(filePath, FileMode.Open), gz As New IO.Compression.GZipStream(fs, IO.Compression.CompressionMode.Decompress), sr As New StreamReader(gz)
-            Return Newtonsoft.Json.JsonConvert.DeserializeObject(Of YFIND_Model.YFIND)(sr.ReadToEnd())
-        End Using
-    End Function
 
     ''' <summary>Whether a pixel at most 3 above or below the point is white.</summary>
     Private Shared Function AnyWhite(f As Bitmap, p As Point) As Boolean
@@ -340,7 +328,7 @@ Public Class ViewTests
             m.RibbonTrackBar深度サイズ.Value = size
             m.Close()
             Pump(100)
-            Dim saved = ReadYfindz(Path.Combine(UseTempHome(), "Y28.yfindz")).設定
+            Dim saved = StartTests.ReadYfindz(Path.Combine(UseTempHome(), "Y28.yfindz")).設定
             Assert.True(saved.chk_ワイヤーフレーム描画)
             Assert.Equal(size, saved.trk_深度サイズ)
         End Using
