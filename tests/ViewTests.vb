@@ -103,7 +103,14 @@ Public Class ViewTests
     <Fact>
     Public Sub Y3_PilesInThresholdColoursPassFailTopsPlanesLabelsAndNorthArrow()
         Using s As New YfindSession()
-            Dim m = OpenSample(s, "Y3")
+            Dim model = YfindSession.Sample()
+            model.現場.現場名 = "Y3"
+            For Each record In model.杭(3).施工データ
+                record.流量 = 80
+                record.回転トルク = 14
+            Next
+            s.OpenFile(StartTests.WriteYfindz(model, "Y3"))
+            Dim m = s.Main
             m.RibbonCheckBox杭番を表示.Checked = False
             TopView(s)
             Dim f = Frame(s)
@@ -124,6 +131,21 @@ Public Class ViewTests
             f = Frame(s)
             AssertColor(Color.Yellow, f.GetPixel(PileAt(s, 0).X, PileAt(s, 0).Y))
             AssertColor(Color.LimeGreen, f.GetPixel(PileAt(s, 1).X, PileAt(s, 1).Y))
+
+            ' Stripes by 流量 (0 to 160): A No.4 reads 80 at every depth, a rate of 0.5, so from the south its side
+            ' shows a coloured and a silver part in every 0.1 m band, not one block.
+            m.m_YF_Model.設定.chk_縞非表示 = False
+            m.cbo_項目2.SelectedItem = m.ro_Items(0)
+            m.btn_更新.PerformClick()
+            m.RibbonCheckBox1m毎に深度を表示.Checked = False
+            ClickItem(m.RibbonButton水平方向に切替)
+            m.nud_倍率.Value = 5
+            f = Frame(s)
+            Dim side = PileAt(s, 3).X - 10
+            Dim kinds = Enumerable.Range(0, f.Height).Select(Function(y) f.GetPixel(side, y)).
+                Select(Function(c) Math.Max(c.R, Math.Max(c.G, c.B)) - Math.Min(c.R, Math.Min(c.G, c.B))).
+                Where(Function(spread) spread < 25 OrElse spread > 80).Select(Function(spread) spread > 80).ToList()
+            Assert.True(kinds.Zip(kinds.Skip(1), Function(a, b) a <> b).Count(Function(changed) changed) >= 20)
         End Using
     End Sub
 

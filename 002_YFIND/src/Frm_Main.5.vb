@@ -108,7 +108,7 @@ Partial Public Class frm_main
 				' partial rate always stay on their own.
 				If Col + 1 <= PileData.GetLength(1) - 1 Then
 					If PaintColor(Val(PileData(SlimePos, Col)), SlimeSettings) = PaintColor(Val(PileData(SlimePos, Col + 1)), SlimeSettings) Then
-						If m_YF_Model.設定.chk_縞非表示 OrElse (ReachedRate(Val(PileData(PaintPos, Col)), PaintSettings) = ReachedRate(Val(PileData(PaintPos, Col + 1)), PaintSettings) AndAlso {0, 1}.Contains(CInt(ReachedRate(Val(PileData(PaintPos, Col)), PaintSettings)))) Then
+						If m_YF_Model.設定.chk_縞非表示 OrElse (ReachedRate(Val(PileData(PaintPos, Col)), PaintSettings) = ReachedRate(Val(PileData(PaintPos, Col + 1)), PaintSettings) AndAlso {0D, 1D}.Contains(ReachedRate(Val(PileData(PaintPos, Col)), PaintSettings))) Then
 							Col += 1
 							Continue Do
 						End If
