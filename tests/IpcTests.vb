@@ -61,6 +61,24 @@ Public Class IpcTests : Implements IDisposable
         End Using
     End Sub
 
+    ''' <summary>Y2: a model with no piles, sent to the waiting program, is refused with one message, then the program ends.</summary>
+    <Fact>
+    Public Sub SendingProgram_ModelWithoutPiles_OneMessageThenTheProgramEnds()
+        Dim home = ChildHome("empty")
+        Dim empty = YfindSession.Sample()
+        empty.杭.Clear()
+        Using yfind = StartMono("YFIND.exe", "", home), ylink = StartMono("YLINK.exe", StartTests.WriteYfindz(empty, "ipc-empty"), home)
+            Try
+                Assert.True(PumpUntil(Function() WindowNames("^OK$").Count = 1, 60000))
+                Xdo("search --onlyvisible --name ^OK$ mousemove --window %1 10 5 click 1")
+                Assert.True(PumpUntil(Function() yfind.HasExited AndAlso ylink.HasExited, 30000))
+            Finally
+                If Not yfind.HasExited Then yfind.Kill()
+                If Not ylink.HasExited Then ylink.Kill()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Y2: the flags' effects on the window, the 閉じる button, and an error while loading.</summary>
     <Fact>
     Public Sub Open_Flags_CloseButton_AndLoadError()

@@ -61,8 +61,8 @@ Public Class StartTests
         empty.杭.Clear()
         Using s As New YfindSession()
             s.OpenFile(WriteYfindz(empty, "empty"))
-            Assert.Contains("エラー: 杭が存在しません。", s.Messages)
-            Assert.True(s.Main.IsDisposed OrElse Not s.Main.Visible)
+            Assert.Equal({"エラー: 杭が存在しません。"}, s.Messages)
+            Assert.True(s.Main.IsDisposed)
         End Using
 
         Dim old = YfindSession.Sample()

@@ -52,23 +52,20 @@ Partial Public Class frm_main
     End Function
 
     Private Function LoadYFINDData(YFINDData As YFIND_Model.YFIND) As Object
-        m_YF_Model = YFINDData
-        ' Cloned before the centring below, so the save copy and the sheet columns read from
-        ' Save_Pile keep the uncentred coordinates.
-        m_Save_YF_Model = DeepClone(m_YF_Model)
-
         Dim YList As IEnumerable(Of Double)
         Dim XList As IEnumerable(Of Double)
         Dim CenterY As Double
         Dim CenterX As Double
 
-        ' With no piles the form closes without saving settings, but the unchanged model is still
-        ' returned.
-        If m_YF_Model.杭 Is Nothing OrElse m_YF_Model.杭.Count = 0 Then
-            MessageBox.Show("杭が存在しません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            m_SettingFileSaveFlag = False
-            Me.Close()
+        ' With no piles the message is raised before the model is taken, so a shown site stays
+        ' drawn and the caller's Catch shows the message, clears the save flag and closes the form.
+        If YFINDData.杭 Is Nothing OrElse YFINDData.杭.Count = 0 Then
+            Throw New Exception("杭が存在しません。")
         Else
+            m_YF_Model = YFINDData
+            ' Cloned before the centring below, so the save copy and the sheet columns read from
+            ' Save_Pile keep the uncentred coordinates.
+            m_Save_YF_Model = DeepClone(m_YF_Model)
             ' Both target and actual positions feed the bounding box, so centring keeps every
             ' plotted point around the origin.
             YList = m_YF_Model.杭.SelectMany(Function(pile) {CDbl(pile.誘導目標Y), Get誘導実績Y(pile)})
