@@ -114,11 +114,16 @@ Public Class OutputTests : Implements IDisposable
         Assert.StartsWith("S-1-5-21-", sid)
         Assert.Equal(sid, written.設定.SID)
         Assert.Equal(10, written.杭.Count)
+        ' Pass and fail by name, as the opened file has them.
+        Dim json = StartTests.ReadYfindzJson(saved & ".yfindz")
+        Assert.Contains("""合否判定_総合"":""合格""", json)
+        Assert.Contains("""合否判定_総合"":""不合格""", json)
 
         Using s As New YfindSession()
             s.OpenFile(saved & ".yfindz")
             Assert.Empty(s.Messages)
             Assert.Equal(10, s.Main.sht_杭一覧.MaxRows)
+            Assert.Equal({"○", "×", ""}, {s.Main.sht_杭一覧(20, 0).Text, s.Main.sht_杭一覧(20, 2).Text, s.Main.sht_杭一覧(20, 7).Text})
             Assert.False(s.Main.RibbonCheckBox鏡面反射.Checked)
             Assert.Equal(9D, CDec(s.Main.sht_項目1(2, 1).Value))
         End Using

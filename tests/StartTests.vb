@@ -21,8 +21,12 @@ Public Class StartTests
 
     ''' <summary>Reads a .yfindz as the program does.</summary>
     Public Shared Function ReadYfindz(filePath As String) As YFIND_Model.YFIND
+        Return JsonConvert.DeserializeObject(Of YFIND_Model.YFIND)(ReadYfindzJson(filePath))
+    End Function
+
+    Public Shared Function ReadYfindzJson(filePath As String) As String
         Using fs = File.OpenRead(filePath), gz As New GZipStream(fs, CompressionMode.Decompress), sr As New StreamReader(gz)
-            Return JsonConvert.DeserializeObject(Of YFIND_Model.YFIND)(sr.ReadToEnd())
+            Return sr.ReadToEnd()
         End Using
     End Function
 

@@ -77,6 +77,8 @@ Namespace Global.YFIND_Model
         Public 実績_杭径 As Decimal?
         Public 実績_空堀長 As Decimal?
         Public 実績_改良長 As Decimal?
+        ''' <summary>JSON では名前(合格 / 不合格)で読み書きする。</summary>
+        <Newtonsoft.Json.JsonConverter(GetType(Newtonsoft.Json.Converters.StringEnumConverter))>
         Public 合否判定_総合 As 合否判定?
         ''' <summary>着底トルク(kN・m)。Nothing なら施工データの最後から求める。</summary>
         Public 着底トルク As Decimal?
