@@ -115,8 +115,21 @@ Public Class ManualAndPanelsTests
 
             Dim again = FloatByCaption(m.tab_杭一覧)
             Assert.Equal(New Size(640, 360), again.Size)
-            again.Close()
+            ' Docked back by a double-click on its caption whose release comes as the tab moves (as on a busy
+            ' machine): the next double-click floats the item panel under the pointer, and no click reaches the list.
+            Dim ticks = Function() Enumerable.Range(0, 10).Select(Function(r) m.sht_杭一覧(0, r).Value & "/" & m.sht_杭一覧(1, r).Value).ToList()
+            Dim before = ticks()
+            Dim release As EventHandler = Sub() If Not m.tab_杭一覧.Floating Then Process.Start("xdotool", "mouseup 1").WaitForExit()
+            AddHandler m.tab_杭一覧.FloatingChanged, release
+            Dim p = m.tab_杭一覧.PointToScreen(New Point(40, 5))
+            Xdo("mousemove " & p.X & " " & p.Y & " click 1 sleep 0.08 mousedown 1")
+            RemoveHandler m.tab_杭一覧.FloatingChanged, release
+            Assert.True(PumpUntil(Function() Not m.tab_杭一覧.Floating))
+            Pump(300)
+            FloatByCaption(m.tab_項目).Close()
             Pump(200)
+            Assert.False(m.tab_杭一覧.Floating)
+            Assert.Equal(before, ticks())
         End Using
     End Sub
 

@@ -225,6 +225,9 @@ Namespace C1.Win.C1Command
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             MyBase.OnMouseDown(e)
             If e.Button = MouseButtons.Left AndAlso e.Clicks >= 2 AndAlso e.Y < CaptionHeight Then
+                ' Released first: moved with the button down, the tab would keep the pointer grab when
+                ' the button's release goes to the window that closes.
+                Capture = False
                 If Floating Then DockBack() Else Float()
             End If
         End Sub
