@@ -226,7 +226,7 @@ Public Class OutputTests : Implements IDisposable
             ' A grey background shows the whole captured picture on the white page.
             s.Main.m_YF_Model.設定.ClearColor = Color.LightGray.ToArgb()
             s.Main.glc_3D.Refresh()
-            Dim page1, page2 As Size, ink1, ink2 As Rectangle, paper As String = Nothing
+            Dim page1, page2 As Size, ink1, ink2 As Rectangle, paper As String = Nothing, maxLeft As Decimal
             WhenShown(Function(f) TypeOf f Is PrintPreviewForm,
                       Sub(f)
                           Dim frm = DirectCast(f, PrintPreviewForm)
@@ -243,6 +243,14 @@ Public Class OutputTests : Implements IDisposable
                           ink2 = Ink(frm.Document, page2)
                           WhenShown(Function(g) g.Text = "Print", Sub(g) Press(g, "OK"))
                           frm.btn_印刷.PerformClick()
+                          ' The highest margin the box takes reads back into it when the settings open again.
+                          For Each act As Action(Of PrintPreviewFormSetting) In {Sub(st As PrintPreviewFormSetting) st.nud_余白_左.Value = st.nud_余白_左.Maximum, Sub(st As PrintPreviewFormSetting) maxLeft = st.nud_余白_左.Value}
+                              WhenShown(Function(g) TypeOf g Is PrintPreviewFormSetting, Sub(g)
+                                                                                           act(DirectCast(g, PrintPreviewFormSetting))
+                                                                                           DirectCast(g, PrintPreviewFormSetting).btn_OK.PerformClick()
+                                                                                       End Sub)
+                              frm.btn_ページ設定.PerformClick()
+                          Next
                           frm.btn_閉じる.PerformClick()
                       End Sub)
             ClickItem(s.Main.RibbonToggleButton印刷)
@@ -261,6 +269,7 @@ Public Class OutputTests : Implements IDisposable
             Assert.InRange(ink2.Left, 39, 41)
             Assert.InRange(ink2.Top, 196, 198)
             Assert.InRange(page2.Width - 40 - ink2.Right, 0, 1)
+            Assert.Equal(127D, maxLeft)
         End Using
         Assert.True(PumpUntil(Function() Run("lpstat", "-W completed -o PDF").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length > jobs, 60000))
     End Sub

@@ -305,6 +305,7 @@ Partial Class PrintPreviewFormSetting
         'nud_余白_上
         '
         Me.nud_余白_上.Location = New System.Drawing.Point(149, 23)
+        Me.nud_余白_上.Maximum = New Decimal(New Integer() {127, 0, 0, 0})
         Me.nud_余白_上.Name = "nud_余白_上"
         Me.nud_余白_上.Size = New System.Drawing.Size(48, 19)
         Me.nud_余白_上.TabIndex = 4
@@ -312,6 +313,7 @@ Partial Class PrintPreviewFormSetting
         'nud_余白_下
         '
         Me.nud_余白_下.Location = New System.Drawing.Point(149, 183)
+        Me.nud_余白_下.Maximum = New Decimal(New Integer() {127, 0, 0, 0})
         Me.nud_余白_下.Name = "nud_余白_下"
         Me.nud_余白_下.Size = New System.Drawing.Size(48, 19)
         Me.nud_余白_下.TabIndex = 3
@@ -319,6 +321,7 @@ Partial Class PrintPreviewFormSetting
         'nud_余白_右
         '
         Me.nud_余白_右.Location = New System.Drawing.Point(250, 105)
+        Me.nud_余白_右.Maximum = New Decimal(New Integer() {127, 0, 0, 0})
         Me.nud_余白_右.Name = "nud_余白_右"
         Me.nud_余白_右.Size = New System.Drawing.Size(48, 19)
         Me.nud_余白_右.TabIndex = 2
@@ -326,6 +329,7 @@ Partial Class PrintPreviewFormSetting
         'nud_余白_左
         '
         Me.nud_余白_左.Location = New System.Drawing.Point(37, 105)
+        Me.nud_余白_左.Maximum = New Decimal(New Integer() {127, 0, 0, 0})
         Me.nud_余白_左.Name = "nud_余白_左"
         Me.nud_余白_左.Size = New System.Drawing.Size(48, 19)
         Me.nud_余白_左.TabIndex = 1
