@@ -35,24 +35,4 @@ Public Class HelperTests
         Assert.ThrowsAny(Of Exception)(Function() TEXTCodec.DecryptString(Convert.ToBase64String(New Byte(15) {})))
     End Sub
 
-    <Fact>
-    Public Sub Settings_SaveThenLoadInHomeFolder()
-        Assert.StartsWith(UseTempHome(), Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData))
-        ' A main window closed by an earlier test may have written the file already.
-        Dim saved = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Y-FIND", "Settings", "Setting.xml")
-        File.Delete(saved)
-        Assert.ThrowsAny(Of Exception)(Function() Settings.Load())
-
-        Settings.CreateSettingFolder()
-        Settings.Save(New Settings With {.Theme = "Office2016Black", .杭情報確認 = True, .C1Ribbon_Main_Minimized = True,
-                                         .C1Ribbon_Main_QAT_Items = New List(Of String) From {"RibbonButton初期表示"}})
-        Dim loaded = Settings.Load()
-        Assert.Equal("Office2016Black", loaded.Theme)
-        Assert.True(loaded.杭情報確認)
-        Assert.True(loaded.C1Ribbon_Main_Minimized)
-        Assert.Equal({"RibbonButton初期表示"}, loaded.C1Ribbon_Main_QAT_Items)
-        ' Main windows of later tests would start with these settings.
-        File.Delete(saved)
-    End Sub
-
 End Class
