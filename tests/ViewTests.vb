@@ -16,9 +16,10 @@ Public Class ViewTests
 #Region "Helpers"
 
     ''' <summary>Opens the sample under its own site name: display settings are kept per site on close.</summary>
-    Private Shared Function OpenSample(s As YfindSession, site As String) As frm_main
+    Private Shared Function OpenSample(s As YfindSession, site As String, Optional change As Action(Of YFIND_Model.YFIND) = Nothing) As frm_main
         Dim model = YfindSession.Sample()
         model.現場.現場名 = site
+        change?.Invoke(model)
         s.OpenFile(StartTests.WriteYfindz(model, site))
         Return s.Main
     End Function
@@ -103,14 +104,12 @@ Public Class ViewTests
     <Fact>
     Public Sub Y3_PilesInThresholdColoursPassFailTopsPlanesLabelsAndNorthArrow()
         Using s As New YfindSession()
-            Dim model = YfindSession.Sample()
-            model.現場.現場名 = "Y3"
-            For Each record In model.杭(3).施工データ
-                record.流量 = 80
-                record.回転トルク = 14
-            Next
-            s.OpenFile(StartTests.WriteYfindz(model, "Y3"))
-            Dim m = s.Main
+            Dim m = OpenSample(s, "Y3", Sub(model)
+                                            For Each record In model.杭(3).施工データ
+                                                record.流量 = 80
+                                                record.回転トルク = 14
+                                            Next
+                                        End Sub)
             m.RibbonCheckBox杭番を表示.Checked = False
             TopView(s)
             Dim f = Frame(s)
