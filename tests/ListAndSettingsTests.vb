@@ -86,14 +86,14 @@ Public Class ListAndSettingsTests
             Assert.Equal(Color.White, sht(5, 0).BackColor)
             Assert.Contains(ListOf(s, "実績_側面下面", 1), Drawn(s))
 
-            ' Ctrl+C copies the selected column: its header and every shown row.
+            ' Ctrl+C copies the selection: its column's header and the selected rows.
             Clipboard.Clear()
             ClickCell(sht, 3, 0)
             ClickCell(sht, 3, 1, keys:="shift")
             FocusWindow(m)
             sht.Focus()
             Xdo("key ctrl+c")
-            Assert.Equal(String.Join(vbCrLf, {"改良体番号 杭番", "No.1", "No.2", "No.3", "No.4", "No.5", "No.6", "No.1", "No.2", "No.3", "No.4"}), Clipboard.GetText())
+            Assert.Equal(String.Join(vbCrLf, {"改良体番号 杭番", "No.1", "No.2"}), Clipboard.GetText())
 
             ' The context menu's コピー copies the selection the right click keeps (two columns).
             Clipboard.Clear()
@@ -103,9 +103,9 @@ Public Class ListAndSettingsTests
             Assert.True(PumpUntil(Function() m.cms_杭一覧.Visible, 3000))
             ClickAt(m.cms_杭一覧, m.btn_コピー.Bounds.X + 20, m.btn_コピー.Bounds.Y + m.btn_コピー.Bounds.Height \ 2)
             Dim lines = Clipboard.GetText().Split({vbCrLf}, StringSplitOptions.None)
-            Assert.Equal(11, lines.Length)
+            Assert.Equal(4, lines.Length)
             Assert.Equal("改良体番号 区分" & vbTab & "改良体番号 杭番", lines(0))
-            Assert.Equal("B棟" & vbTab & "No.4", lines(10))
+            Assert.Equal("B棟" & vbTab & "No.1", lines(3))
         End Using
     End Sub
 

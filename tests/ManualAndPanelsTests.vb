@@ -29,7 +29,7 @@ Public Class ManualAndPanelsTests
     End Sub
 
     <Fact>
-    Public Sub OperationManual_GoesToTheDesktopOpener_NoOpenerKeepsTheProgram()
+    Public Sub OperationManual_GoesToTheDesktopOpener_NoOpenerIsReported()
         Dim bin = Path.Combine(UseTempHome(), "opener")
         Directory.CreateDirectory(bin)
         Dim opened = Path.Combine(bin, "opened.txt")
@@ -56,7 +56,7 @@ Public Class ManualAndPanelsTests
                 ClickManual(s.Main)
                 Assert.False(s.Main.IsDisposed)
                 Assert.True(s.Main.Visible)
-                Assert.Empty(s.Messages)
+                Assert.StartsWith("エラー: ", Assert.Single(s.Messages))
                 Assert.Equal(Cursors.Default, s.Main.Cursor)
             End Using
         Finally

@@ -365,11 +365,13 @@ Public Class OutputTests : Implements IDisposable
         Settings.Save(New Settings With {.杭情報確認 = True})
         Try
             Using s As New YfindSession()
-                s.OpenFile(StartTests.WriteYfindz(Model("杭情報試験"), "pileinfo"))
+                Dim onePile = Model("杭情報試験")
+                onePile.杭.RemoveRange(1, 9)
+                s.OpenFile(StartTests.WriteYfindz(onePile, "pileinfo"))
                 Assert.True(s.Main.RibbonTab開発者用.Visible)
                 ClickItem(s.Main.RibbonButton杭情報確認)
                 Dim f = s.Main.f_PileInfo
-                Assert.True(PumpUntil(Function() f.sht_Pile.MaxRows = 10))
+                Assert.True(PumpUntil(Function() f.sht_Pile.MaxRows = 1))
                 Assert.Equal({"A棟", "No.1", "3.0"}, {f.sht_Pile(0, 0).Text, f.sht_Pile(1, 0).Text, f.sht_Pile(2, 0).Text})
                 Assert.Equal(40D, CDec(f.sht_Pile(3, 0).Value))
 
@@ -386,6 +388,11 @@ Public Class OutputTests : Implements IDisposable
                 Assert.Equal(f.sht_回転トルク(0, 3).BackColor.ToArgb(), info(13, 1).BackColor.ToArgb())
                 Assert.Equal("12.8", info(10, 4).Text)
                 Assert.Equal(f.sht_回転トルク(0, 2).BackColor.ToArgb(), info(13, 4).BackColor.ToArgb())
+
+                ' 更新 reads the list again and shows the same pile, also when it is the only one.
+                f.btn_更新.PerformClick()
+                Assert.Equal("号棟：A棟　杭番：No.1", f.lbl_号棟杭番.Text)
+                Assert.Equal("12.8", f.sht_Info(10, 4).Text)
             End Using
         Finally
             Settings.Save(New Settings())

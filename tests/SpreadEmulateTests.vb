@@ -46,8 +46,7 @@ Public Class SpreadEmulateTests
 
             Assert.Equal(String.Join(vbCrLf,
                 "表示" & vbTab & "改良体番号 号棟" & vbTab & "改良体番号 杭番" & vbTab & "日付" & vbTab & "施工済" & vbTab & "設計値 Xm",
-                "レ " & vbTab & "A0" & vbTab & "P0" & vbTab & "" & vbTab & "レ " & vbTab & "1.500",
-                "　 " & vbTab & "A2" & vbTab & "P2" & vbTab & "" & vbTab & "　 " & vbTab & "3.500"), Clipboard.GetText())
+                "レ " & vbTab & "A0" & vbTab & "P0" & vbTab & "" & vbTab & "レ " & vbTab & "1.500"), Clipboard.GetText())
             Assert.Empty(sht.GetBlocks())
         End Using
     End Sub
@@ -85,6 +84,11 @@ Public Class SpreadEmulateTests
             SpreadEmulate.Paste(sht, True, True)
             Assert.Equal({"h1", "h2", "h3"}, {sht(2, 0).Text, sht(3, 0).Text, sht(4, 0).Text})
             Assert.Equal({"X0", "P2", "Z0"}, {sht(2, 2).Text, sht(3, 2).Text, sht(4, 2).Text})
+
+            ' The line break that ends a copied block pastes no empty row below it.
+            Clipboard.SetText("Q0" & vbTab & "Q1" & vbCrLf)
+            SpreadEmulate.Paste(sht, True, True)
+            Assert.Equal({"Q0", "Q1", "X0"}, {sht(2, 0).Text, sht(3, 0).Text, sht(2, 2).Text})
         End Using
     End Sub
 

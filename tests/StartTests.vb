@@ -52,6 +52,8 @@ Public Class StartTests
             Assert.Equal({"", "", ""}, {sht(4, 5).Text, sht(11, 5).Text, sht(15, 5).Text})
             Assert.Equal("", sht(11, 4).Text)
             Assert.Equal(1, sht(1, 0).Value)
+            ' Deviations are measured minus planned: B No.2 dug 1.6 m empty against 1.5 m planned.
+            Assert.Equal(10, CDbl(sht(18, 7).Value), 6)
 
             ' Centred: the extremes of the target and measured positions sit around the origin.
             Dim xs = m.m_YF_Model.杭.SelectMany(Function(p) {CDbl(p.誘導目標X), frm_main.Get誘導実績X(p)})

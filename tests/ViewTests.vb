@@ -233,6 +233,10 @@ Public Class ViewTests
             ClickItem(m.RibbonButton水平方向に切替)
             Assert.Equal(0, m.m_RotateY)
             Assert.Equal(CDbl(cam.Target.Z), CDbl(cam.Eye.Z), 3)
+            ' The light comes from the side looked from in the very frame the view turns: drawn again, it looks the same.
+            m.m_RotateX = Math.PI / 2
+            cam.Update(m)
+            Assert.True(SameImage(Frame(s), Frame(s)))
         End Using
     End Sub
 
@@ -260,6 +264,13 @@ Public Class ViewTests
             m.btn_選択.PerformClick()
             Pump(100)
             Assert.Equal({1, 1, 0, 1, 1, 0, 0, 0, 0, 0}, column0())
+
+            ' 実績のみ draws no pile that was not built, so a rectangle over the whole view leaves those out.
+            Choose(m.RibbonComboBox表示対象, m.RibbonButton表示対象_実績のみ)
+            m.btn_選択.PerformClick()
+            Pump(100)
+            Drag(g, New Point(5, 5), New Point(g.Width - 5, g.Height - 5))
+            Assert.Equal({1, 1, 1, 1, 1, 0, 1, 1, 1, 0}, column0())
         End Using
     End Sub
 

@@ -50,9 +50,7 @@ Public NotInheritable Class SpreadEmulate
                             Next
                         End If
 
-                        ' Rows here span the whole sheet; only the column range comes from the
-                        ' block.
-                        For i = 0 To sht.MaxRows - 1
+                        For i = Block.TopRow To Block.BottomRow
                             If Not sht.Rows(i).Hidden Then
                                 Dim selectRowText As String = ""
                                 Dim selectColumnCount As Integer = 0
@@ -127,8 +125,9 @@ Public NotInheritable Class SpreadEmulate
             If text.Trim.Length > 0 Then
                 If sht.ActivePosition.Row >= 0 And sht.ActivePosition.Column >= 0 Then
                     ' Splits on CR only. The LF left at the start of every later line is removed
-                    ' by the Trim applied to each field.
-                    Dim s As String() = text.Split(New Char() {vbCr})
+                    ' by the Trim applied to each field. The line break that ends a copied block
+                    ' is dropped first, so it pastes no empty row.
+                    Dim s As String() = If(text.EndsWith(vbCrLf), text.Remove(text.Length - 2), text).Split(New Char() {vbCr})
 
                     Dim startRow As Integer = 0
 
@@ -199,13 +198,13 @@ Public NotInheritable Class SpreadEmulate
                     ' Only the first character of each affix is used. A "$" becomes the editor's
                     ' currency symbol, or the current region's when that is empty. An empty affix
                     ' makes the indexing throw, and the Catch falls back to CellText.
-                    Dim Prefix As String = If(isExistPrefix, nn.PositivePrefix(0).ToString.Replace("$", currencySymbol), "")
+                    Dim Prefix As String = If(isExistPrefix, If(s.CellValue < 0, nn.NegativePrefix, nn.PositivePrefix)(0).ToString.Replace("$", currencySymbol), "")
 
                     ' The absolute value is formatted, so any sign shown has to come from the
                     ' affixes.
                     Dim ans As String = Format(Math.Abs(s.CellValue), nn.Digit)
 
-                    Dim PS As String = If(isExistPrefix, nn.PositiveSuffix(0).ToString.Replace("$", currencySymbol), "")
+                    Dim PS As String = If(isExistPrefix, If(s.CellValue < 0, nn.NegativeSuffix, nn.PositiveSuffix)(0).ToString.Replace("$", currencySymbol), "")
 
                     caption = Prefix & ans & PS
                 End If

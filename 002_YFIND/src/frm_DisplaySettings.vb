@@ -96,6 +96,7 @@ Check:
                 color2 = Color.FromArgb(trk_R.Value, trk_G.Value, 255)
             End If
 
+            pic.Image?.Dispose()
             pic.Image = New Bitmap(pic.Width, pic.Height)
 
             Dim g As Graphics = Graphics.FromImage(pic.Image)

@@ -182,7 +182,7 @@ Public Class frm_PileInfo
     Private Sub btn_更新_Click(sender As Object, e As EventArgs) Handles btn_更新.Click
         Me.Initialize()
         If Me.LatestRow >= 0 Then
-            If Me.sht_Pile.MaxRows - 1 <> 0 Then
+            If Me.sht_Pile.MaxRows > Me.LatestRow Then
                 Me.DataConfirm(Me.LatestRow)
             End If
         End If

@@ -25,8 +25,6 @@ Partial Public Class frm_main
             ' A specular value of 0 turns highlights off; 0.5 gives a moderate highlight.
             Dim f_鏡面反射 As Single = If(RibbonCheckBox鏡面反射.Checked, 0.5, 0)
 
-            'ライトの位置を設定する
-            GL.Light(LightName.Light0, LightParameter.Position, New Vector4(vec_light_pos, 0))
             'スペキュラ i.e.鏡面反射
             GL.Light(LightName.Light0, LightParameter.Specular, New Color4(f_鏡面反射, f_鏡面反射, f_鏡面反射, 1))
             'マテリアル: フロント, 鏡面反射
@@ -58,6 +56,10 @@ Partial Public Class frm_main
             GL.LoadIdentity()
             Dim LookAtmat As Matrix4d = Matrix4d.LookAt(eye, target, up)
             GL.LoadMatrix(LookAtmat)
+            'ライトの位置を設定する
+            ' GL transforms the position by the modelview matrix in force, so it is set after this
+            ' frame's view matrix.
+            GL.Light(LightName.Light0, LightParameter.Position, New Vector4(vec_light_pos, 0))
 
             DrawTexture_Pile()
             DrawTexture_Depth()
@@ -124,7 +126,11 @@ Partial Public Class frm_main
                 ' Plan+results mode uses measured positions only for checked rows. Results-only
                 ' mode uses them for every row that has a checkbox.
                 Dim 実績_task As Boolean = (range_計画実績 AndAlso checked) OrElse (range_実績 AndAlso range_絞込)
-                If Not (実績_task OrElse range_計画のみ2D OrElse range_計画のみ3D OrElse range_計画実績) Then Continue For
+                ' A pile this mode does not draw cannot be picked.
+                If Not (実績_task OrElse range_計画のみ2D OrElse range_計画のみ3D OrElse range_計画実績) Then
+                    values(i) = New Object() {0}
+                    Continue For
+                End If
                 Dim 杭 = m_YF_Model.杭(i)
                 ' The diameter in mm becomes a radius in metres: 600 gives 0.3.
                 Dim 杭径 = If(実績_task, Get実績_杭径(杭), CDbl(杭.杭径)) * 0.001 / 2

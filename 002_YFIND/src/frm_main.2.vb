@@ -105,11 +105,12 @@ Partial Public Class frm_main
                                 UserName.Replace("\", "\\").Replace("'", "\'"),
                                 DomainName.Replace("\", "\\").Replace("'", "\'"))
 
-        Dim searcher As New ManagementObjectSearcher("root\CIMV2", strSQL)
-        ' Only the first matching account's SID is used; with no match the result is Nothing.
-        For Each mo As ManagementObject In searcher.Get()
-            Return CStr(mo.Properties("SID").Value)
-        Next
+        Using searcher As New ManagementObjectSearcher("root\CIMV2", strSQL), accounts As ManagementObjectCollection = searcher.Get()
+            ' Only the first matching account's SID is used; with no match the result is Nothing.
+            For Each mo As ManagementObject In accounts
+                Return CStr(mo.Properties("SID").Value)
+            Next
+        End Using
 
         Return Nothing
     End Function
@@ -341,7 +342,7 @@ Partial Public Class frm_main
             ' 12.
             Set杭一覧_項目(17, item.Row, Save_Pile.誘導目標Y, Save_Pile.誘導実績Y, 1000, True)
             ''18列目(空堀長(実績-計画))
-            Set杭一覧_項目(18, item.Row, item.pile.実績_空堀長, item.pile.空堀長, 100, False)
+            Set杭一覧_項目(18, item.Row, item.pile.空堀長, item.pile.実績_空堀長, 100, False)
 
             ''19列目(最終深度(実績-計画))
             Set杭一覧_項目(19, item.Row, item.pile.空堀長, item.pile.改良長, 実績_深度, 100)

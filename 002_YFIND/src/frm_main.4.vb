@@ -154,7 +154,9 @@ Partial Public Class frm_main
         Dim BgClr As Color = If(clr.R = 255 And clr.G = 255 And clr.B = 255, Color.Black, Color.White)
 
         Using g = Drawing.Graphics.FromImage(bmp)
-            g.FillRectangle(New SolidBrush(BgClr), 0, 0, bmp.Width, bmp.Height)
+            Using bgBrush As New SolidBrush(BgClr)
+                g.FillRectangle(bgBrush, 0, 0, bmp.Width, bmp.Height)
+            End Using
             Dim targetSf As New StringFormat
             targetSf.Alignment = StringAlignment.Center
             targetSf.LineAlignment = StringAlignment.Center
@@ -168,12 +170,15 @@ Partial Public Class frm_main
                     drw.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
 
                     Dim font As New Font("ＭＳ ゴシック", defSize)
-                    drw.DrawString(CStr(c), font, New SolidBrush(clr), defX * defaultLen, defY, targetSf)
+                    Using brush As New SolidBrush(clr)
+                        drw.DrawString(CStr(c), font, brush, defX * defaultLen, defY, targetSf)
+                    End Using
                     font.Dispose()
                     drw.Dispose()
                 End Using
 
                 g.DrawImage(bmp2, pos * defWidth, 0, defWidth * defaultLen, defHeight)
+                bmp2.Dispose()
 
                 pos += defaultLen
             Next
@@ -183,13 +188,14 @@ Partial Public Class frm_main
 
         Dim iptData As IntPtr = data.Scan0
 
-        bmp.UnlockBits(data)
-
 
         Dim intTextureAtlas As Integer
         intTextureAtlas = GL.GenTexture()
         GL.BindTexture(TextureTarget.Texture2D, intTextureAtlas)
         GL.TexImage2D(TextureTarget.Texture2D, 0, PixelInternalFormat.Rgba, bmp.Width, bmp.Height, 0, OpenTK.Graphics.OpenGL.PixelFormat.Bgra, PixelType.UnsignedByte, iptData)
+        ' The pixels stay locked until GL has copied them.
+        bmp.UnlockBits(data)
+        bmp.Dispose()
         GL.TexParameter(TextureTarget.Texture2D, TextureParameterName.TextureMinFilter, CInt(TextureMinFilter.Linear))
         GL.TexParameter(TextureTarget.Texture2D, TextureParameterName.TextureMagFilter, CInt(TextureMagFilter.Linear))
         GL.TexParameter(TextureTarget.Texture2D, TextureParameterName.TextureWrapS, CInt(TextureWrapMode.Repeat))

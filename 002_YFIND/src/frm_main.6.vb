@@ -311,7 +311,7 @@ Partial Public Class frm_main
         GL.End()
 
         ' Arrowhead.
-        GL.Begin(PrimitiveType.LineStrip)
+        GL.Begin(PrimitiveType.LineLoop)
         GL.Vertex3(0, 6, 0)
         GL.Vertex3(-2, 2, 0)
         GL.Vertex3(2, 2, 0)

@@ -307,8 +307,8 @@ Partial Public Class frm_main
             Return
         End If
         Me.Cursor = Cursors.WaitCursor
+        Dim sfd As New SaveFileDialog
         Try
-            Dim sfd As New SaveFileDialog
             sfd.AddExtension = True
             If m_FilePath <> "" Then
                 Dim fileName As String = m_FilePath
@@ -341,9 +341,10 @@ Partial Public Class frm_main
                 FileSave(sfd.FileName, m_Save_YF_Model)
                 MessageBox.Show("保存しました。", "確認", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             End If
-            sfd.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+        Finally
+            sfd.Dispose()
         End Try
         ' Reached on success, cancel and error alike, so the toggle never stays pressed.
         RibbonToggleButtonyfindzファイル出力.Pressed = False

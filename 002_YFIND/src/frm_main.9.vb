@@ -72,6 +72,7 @@ Partial Public Class frm_main
         End If
         Dim tBmp As New Bitmap(bmp, w, h)
         e.Graphics.DrawImage(bmp, New Rectangle(e.MarginBounds.Left, e.MarginBounds.Top, w, h))
+        tBmp.Dispose()
         '印刷するページがまだある場合は、e.HasMorePagesをTrueにする
         e.HasMorePages = False
     End Sub
@@ -578,8 +579,8 @@ Partial Public Class frm_main
             ' Unix の Mono は文書を既定のアプリに渡さないため、デスクトップの xdg-open で開く
             Dim manual As String = IO.Path.Combine(Application.StartupPath, "Y-FIND操作説明書.pdf")
             If Environment.OSVersion.Platform = PlatformID.Unix Then System.Diagnostics.Process.Start("xdg-open", """" & manual & """") Else System.Diagnostics.Process.Start(manual)
-        Catch
-
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Hand)
         End Try
         Cursor = Cursors.Default
     End Sub

@@ -4,7 +4,7 @@ Imports System.IO
 Imports System.Text.RegularExpressions
 
 ''' <summary>WQLの問合せを実行する。答えられるのは Win32_UserAccount の Name と Domain による検索。</summary>
-Public Class ManagementObjectSearcher
+Public Class ManagementObjectSearcher : Inherits ComponentModel.Component
 
     Private ReadOnly _query As String
 
@@ -61,7 +61,9 @@ Public Class ManagementObjectSearcher
 
 End Class
 
-Public Class ManagementObjectCollection : Inherits List(Of ManagementObject)
+Public Class ManagementObjectCollection : Inherits List(Of ManagementObject) : Implements IDisposable
+    Public Sub Dispose() Implements IDisposable.Dispose
+    End Sub
 End Class
 
 Public Class ManagementObject
