@@ -29,6 +29,12 @@ Public Class CalmeZoTests
             MouseTo(KeyOf(kb, "CLR"))
             Xdo("click 1")
             Assert.True(PumpUntil(Function() tb.Text = "", 3000), "after CLR: " & tb.Text)
+            ' Held, a digit repeats after the 2 s wait, every 0.5 s, then types once more on release.
+            MouseTo(KeyOf(kb, "7"))
+            Xdo("mousedown 1")
+            Pump(2800)
+            Xdo("mouseup 1")
+            Assert.True(PumpUntil(Function() tb.Text = "777", 3000), "held: " & tb.Text)
             MouseTo(KeyOf(kb, "ENT"))
             Xdo("click 1")
             Assert.True(PumpUntil(Function() enter, 3000))

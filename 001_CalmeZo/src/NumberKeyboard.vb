@@ -58,6 +58,11 @@ Public Class NumberKeyboard
     ''' repeats its digit.
     ''' </summary>
     Private Sub Keybord0KeyPanelButton_Click(sender As Object, e As EventArgs) Handles Keybord7KeyPanelButton.Click, Keybord9KeyPanelButton.Click, Keybord6KeyPanelButton.Click, Keybord5KeyPanelButton.Click, Keybord4KeyPanelButton.Click, Keybord3KeyPanelButton.Click, Keybord2KeyPanelButton.Click, Keybord1KeyPanelButton.Click, Keybord0KeyPanelButton.Click, Keybord8KeyPanelButton.Click, Keybord7KeyPanelButton.DelayOnClick, Keybord9KeyPanelButton.DelayOnClick, Keybord6KeyPanelButton.DelayOnClick, Keybord5KeyPanelButton.DelayOnClick, Keybord4KeyPanelButton.DelayOnClick, Keybord3KeyPanelButton.DelayOnClick, Keybord2KeyPanelButton.DelayOnClick, Keybord1KeyPanelButton.DelayOnClick, Keybord0KeyPanelButton.DelayOnClick, Keybord8KeyPanelButton.DelayOnClick
+        ' DelayOnClick comes from a timer thread, so the key is typed on this control's thread.
+        If InvokeRequired Then
+            BeginInvoke(New EventHandler(AddressOf Keybord0KeyPanelButton_Click), sender, e)
+            Return
+        End If
         Dim sendBtn As Button = sender
 
         ' A single digit is sent as itself; it needs no braces, so each digit button's Text must
@@ -67,7 +72,7 @@ Public Class NumberKeyboard
 
     Private Sub ClearKeyPanelButton_Click(sender As Object, e As EventArgs) Handles ClearKeyPanelButton.Click
         ' Ctrl+A selects the whole field first so the Backspace that follows deletes all of it.
-        SendKeys.Send("^A")
+        SendKeys.Send("^a")
         SendKeys.Send("{BACKSPACE}")
     End Sub
 
