@@ -90,6 +90,8 @@ Partial Public MustInherit Class PanelButtonBase : Inherits Button
     Protected Overrides Sub OnMouseDown(mevent As System.Windows.Forms.MouseEventArgs)
         MyBase.OnMouseDown(mevent)
         If _delay_on_click_enabled Then
+            ' A press with another button while one is held replaces the running timer.
+            _delay_click_thread?.Dispose()
             ' The System.Threading.Timer callback runs on a thread-pool thread, not the UI thread,
             ' so DelayOnClick handlers must marshal any control access. It first fires after the
             ' wait time and then every interval. With the defaults of 2000 and 500, it fires at
@@ -97,9 +99,10 @@ Partial Public MustInherit Class PanelButtonBase : Inherits Button
             _delay_click_thread = New Threading.Timer(Sub()
                                                           ' When not repeatable, the timer is disposed on its
                                                           ' first tick so the event fires at most once.
-                                                          ' Clearing the field also makes OnMouseUp skip it.
+                                                          ' Clearing the field also makes OnMouseUp skip it; a
+                                                          ' release may have cleared it already.
                                                           If _delay_on_click_repeatable = False Then
-                                                              _delay_click_thread.Dispose()
+                                                              _delay_click_thread?.Dispose()
                                                               _delay_click_thread = Nothing
                                                           End If
                                                           ' Control.MouseButtons reads the live button state,
