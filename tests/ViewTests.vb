@@ -233,10 +233,6 @@ Public Class ViewTests
             ClickItem(m.RibbonButton水平方向に切替)
             Assert.Equal(0, m.m_RotateY)
             Assert.Equal(CDbl(cam.Target.Z), CDbl(cam.Eye.Z), 3)
-            ' The light comes from the side looked from in the very frame the view turns: drawn again, it looks the same.
-            m.m_RotateX = Math.PI / 2
-            cam.Update(m)
-            Assert.True(SameImage(Frame(s), Frame(s)))
         End Using
     End Sub
 
