@@ -3,7 +3,6 @@ Imports OpenTK
 Imports OpenTK.Graphics
 Imports OpenTK.Graphics.OpenGL
 Imports OpenTK.Platform
-Imports YFIND.clsCommonMethod
 Imports GrapeCity.Win.ElTabelleSheet
 Imports GrapeCity.Win.ElTabelleSheet.Editors
 Imports GrapeCity.Win.ElTabelleSheet.Events

@@ -56,9 +56,9 @@ Public Class frm_PileInfo
         sht_Pile.MaxRows = f_main.m_YF_Model.杭.Count
         For Each data As Object In f_main.m_YF_Model.杭.Select(Function(pile, Row) New With {pile, Row})
             With sht_Pile
-                .Item(0, data.Row).Text = f_main.Get号棟(data.pile)
-                .Item(1, data.Row).Text = f_main.Get杭番(data.pile)
-                .Item(2, data.Row).Text = f_main.Get実績_改良長(data.pile)
+                .Item(0, data.Row).Text = frm_main.Get号棟(data.pile)
+                .Item(1, data.Row).Text = frm_main.Get杭番(data.pile)
+                .Item(2, data.Row).Text = frm_main.Get実績_改良長(data.pile)
                 Dim m_PileData(,) = f_main.m_PileDatas(data.Row)
                 ' Takes the last 50 columns of row 5, dropping negative indices when there are
                 ' fewer than 50 columns.

@@ -6,7 +6,7 @@ Imports YFIND.Remote
 Partial Public Class frm_main
     Inherits C1.Win.Ribbon.C1RibbonForm
 
-#Region "'## フォーム(子)"
+#Region "フォーム(子)"
     ''' <summary>
     ''' Child form references start as Nothing. They stay Nothing until a form is created and
     ''' assigned, so check them before use from other classes.
@@ -37,7 +37,7 @@ Partial Public Class frm_main
     ''' All six extents start at 0. A span such as m_Max_X - m_Min_X is therefore 0 until the data
     ''' bounds are set.
     ''' </summary>
-    Public m_Min_X As Double '####_001_####
+    Public m_Min_X As Double
     Public m_Min_Y As Double
     Public m_Max_X As Double
     Public m_Max_Y As Double
@@ -49,7 +49,7 @@ Partial Public Class frm_main
     Private m_Min_Z As Double
     Private m_MaxDiamater As Double
     Private m_MaxPileTextLength As Integer
-    Private m_HorVerPlaneMaxSize As Double '前面・側面ビューの最大サイズ(南北、東西の大きい方を設定)　####_018_####
+    Private m_HorVerPlaneMaxSize As Double '前面・側面ビューの最大サイズ(南北、東西の大きい方を設定)
     Public m_EyeTargetDistance As Double
     ''' <summary>
     ''' Jagged array: one two-dimensional String array per mode. Every cell is stored as text, so
@@ -67,13 +67,13 @@ Partial Public Class frm_main
     ''' </summary>
     Private m_位置_深度() As dat_位置
     Private m_位置_標高() As dat_位置
-    Private m_DisplayListIndexArray As Integer() '##
+    Private m_DisplayListIndexArray As Integer()
 
     ''' <summary>
     ''' Nullable, so "no value" can be told apart from a stored 0. Check HasValue before reading
     ''' Value, because reading Value while it is empty throws.
     ''' </summary>
-    Private m_intTextureAtlas_Number As Nullable(Of Integer) '####_024_####
+    Private m_intTextureAtlas_Number As Nullable(Of Integer)
     ''' <summary>
     ''' Same rule as m_intTextureAtlas_Number. Nothing and 0 are different states here.
     ''' </summary>
@@ -94,20 +94,20 @@ Partial Public Class frm_main
 
 
 #Region "変数宣言"
-    Private m_obj_remote As RemoteObjectYFIND '####_001_####
+    Private m_obj_remote As RemoteObjectYFIND
     Public m_e_ylink As RemoteObjectYFIND.OpenEventArgs
     ''' <summary>
     ''' Bitmap holds a GDI+ resource that stays allocated until the bitmap is disposed.
     ''' </summary>
-    Private bmp As System.Drawing.Bitmap '####_018_####
+    Private bmp As System.Drawing.Bitmap
 #End Region
 
 #Region "色変更・追加用変数"
     ''' <summary>
     ''' Size is a structure, so this starts at 0 by 0 until assigned.
     ''' </summary>
-    Private m_杭一覧_Size As Size  '####_100_####
-    Private m_項目_Size As Size  '####_100_####
+    Private m_杭一覧_Size As Size
+    Private m_項目_Size As Size
 #End Region
 
     ''' <summary>
