@@ -1,7 +1,7 @@
 ''' <summary>
 ''' MakeCylinder の帯: 深度1 上端 Z、深度2 下端 Z、項目1 色、項目2 色を塗る割合。
 ''' </summary>
-Public Class w(Of T1, T2, T3, T4)
+Public Class DepthBand(Of T1, T2, T3, T4)
     Public 深度1 As T1
     Public 深度2 As T2
     Public 項目1 As T3
@@ -18,7 +18,7 @@ End Class
 ''' <summary>
 ''' コントロールと、その画像を代わりに見せる PictureBox の組。
 ''' </summary>
-Public Class ab(Of T1, T2)
+Public Class ControlPicturePair(Of T1, T2)
     Public ctrl As T1
     Public picBox As T2
 
@@ -27,11 +27,3 @@ Public Class ab(Of T1, T2)
         Me.picBox = picBox
     End Sub
 End Class
-
-''' <summary>
-''' 杭一覧の列: trace 0 列目(表示)、check 1 列目(実績データ表示)。
-''' </summary>
-Public Enum lc
-    trace = 0
-    check = 1
-End Enum

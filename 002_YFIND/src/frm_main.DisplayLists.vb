@@ -15,10 +15,10 @@ Partial Public Class frm_main
 
 
 	''' <summary>
-	''' Compiles every display list for one pile in one Z mode and records its extents in m_位置(Row).
+	''' Compiles every display list for one pile in one Z mode and records its extents in 位置(Row).
 	''' 深度表示 puts the pile top at Z 0; otherwise Z is the elevation minus m_Max_Z.
 	''' </summary>
-	Private Sub MakeCylinder(ByVal Row As Integer, ByVal FormLoading As Boolean, ByVal m_位置 As dat_位置(), ByVal m_DisplayLists As dat_DisplayLists, ByVal 深度表示 As Boolean)
+	Private Sub MakeCylinder(ByVal Row As Integer, ByVal FormLoading As Boolean, ByVal 位置 As dat_位置(), ByVal DisplayLists As dat_DisplayLists, ByVal 深度表示 As Boolean)
 		Dim Pile As YFIND_Model.Pile = m_YF_Model.杭(Row)
 		Dim PileData(,) As String = m_PileDatas(Row)
 
@@ -36,7 +36,7 @@ Partial Public Class frm_main
 		Dim 改良長 As Decimal = Pile.改良長
 		Dim 実績_杭径 As Decimal = Get実績_杭径(Pile) * 0.001 / 2.0
 		Dim 実績_空掘長 As Decimal = Get実績_空堀長(Pile)
-		Dim m_MaxDepth As Decimal = m_MaxDepths(Row)
+		Dim MaxDepth As Decimal = m_MaxDepths(Row)
 		Dim 合否判定 As YFIND_Model.Pile.合否判定 = Get合否判定(Pile)
 
 		Dim EmpColor As Color = Color.FromArgb(m_YF_Model.設定.EmpColor)
@@ -45,43 +45,43 @@ Partial Public Class frm_main
 
 		' The list starts empty, because Take(0) drops the sentinel element. Fields: 深度1 top Z,
 		' 深度2 bottom Z, 項目1 colour, 項目2 coloured fraction.
-		Dim d1s As List(Of w(Of Decimal, Decimal, Color, Decimal)) = New List(Of w(Of Decimal, Decimal, Color, Decimal))({
-			New w(Of Decimal, Decimal, Color, Decimal)(Decimal.MinValue, Decimal.MinValue, Color.White, Decimal.MinValue)
+		Dim bands As List(Of DepthBand(Of Decimal, Decimal, Color, Decimal)) = New List(Of DepthBand(Of Decimal, Decimal, Color, Decimal))({
+			New DepthBand(Of Decimal, Decimal, Color, Decimal)(Decimal.MinValue, Decimal.MinValue, Color.White, Decimal.MinValue)
 		}.Take(0))
 
-		m_位置(Row).目標X = CDbl(誘導目標X)
-		m_位置(Row).目標Y = CDbl(誘導目標Y)
-		m_位置(Row).Top_目標_空掘 = CDbl(誘導目標Z)
-		m_位置(Row).Top_目標 = CDbl(誘導目標Z - 空堀長)
-		m_位置(Row).実績X = CDbl(誘導実績X)
-		m_位置(Row).実績Y = CDbl(誘導実績Y)
-		m_位置(Row).Top_実績_空掘 = CDbl(誘導実績Z)
-		m_位置(Row).Top_実績 = CDbl(誘導実績Z - 実績_空掘長)
+		位置(Row).目標X = CDbl(誘導目標X)
+		位置(Row).目標Y = CDbl(誘導目標Y)
+		位置(Row).Top_目標_空掘 = CDbl(誘導目標Z)
+		位置(Row).Top_目標 = CDbl(誘導目標Z - 空堀長)
+		位置(Row).実績X = CDbl(誘導実績X)
+		位置(Row).実績Y = CDbl(誘導実績Y)
+		位置(Row).Top_実績_空掘 = CDbl(誘導実績Z)
+		位置(Row).Top_実績 = CDbl(誘導実績Z - 実績_空掘長)
 		' Both bottoms default to the top of the improved part. They are overwritten below only
 		' when at least one measured band exists.
-		m_位置(Row).Bottom_実績 = CDbl(誘導実績Z - 実績_空掘長)
-		m_位置(Row).Bottom_実績_計画深度部 = CDbl(誘導実績Z - 実績_空掘長)
-		m_位置(Row).Bottom_計画 = CDbl(誘導目標Z - 空堀長 - 改良長)
+		位置(Row).Bottom_実績 = CDbl(誘導実績Z - 実績_空掘長)
+		位置(Row).Bottom_実績_計画深度部 = CDbl(誘導実績Z - 実績_空掘長)
+		位置(Row).Bottom_計画 = CDbl(誘導目標Z - 空堀長 - 改良長)
 
 		''空掘部
 		'最上部
-		m_DisplayLists.実績_空掘_上面_面_合否有(Row) = GL.GenLists(1)
-		GL.NewList(m_DisplayLists.実績_空掘_上面_面_合否有(Row), ListMode.Compile)
+		DisplayLists.実績_空掘_上面_面_合否有(Row) = GL.GenLists(1)
+		GL.NewList(DisplayLists.実績_空掘_上面_面_合否有(Row), ListMode.Compile)
 		If 実績_空掘長 > 0 Then
 			CylinderTopOrBottomSurface(誘導実績X, 誘導実績Y, 誘導実績Z, 実績_杭径, EmpColor, 合否判定, False)
 		End If
 		GL.EndList()
 
-		m_DisplayLists.実績_空掘_上面_面_合否無(Row) = GL.GenLists(1)
-		GL.NewList(m_DisplayLists.実績_空掘_上面_面_合否無(Row), ListMode.Compile)
+		DisplayLists.実績_空掘_上面_面_合否無(Row) = GL.GenLists(1)
+		GL.NewList(DisplayLists.実績_空掘_上面_面_合否無(Row), ListMode.Compile)
 		If 実績_空掘長 > 0 Then
 			CylinderTopOrBottomSurface(誘導実績X, 誘導実績Y, 誘導実績Z, 実績_杭径, EmpColor, Nothing, False)
 		End If
 		GL.EndList()
 
 		'側面、最下面
-		m_DisplayLists.実績_空掘_側面下面_面(Row) = GL.GenLists(1)
-		GL.NewList(m_DisplayLists.実績_空掘_側面下面_面(Row), ListMode.Compile)
+		DisplayLists.実績_空掘_側面下面_面(Row) = GL.GenLists(1)
+		GL.NewList(DisplayLists.実績_空掘_側面下面_面(Row), ListMode.Compile)
 		CylinderSideSurface(誘導実績X, 誘導実績Y, 誘導実績Z, 誘導実績Z - 実績_空掘長, 実績_杭径, EmpColor)
 		If 実績_空掘長 > 0 Then
 			CylinderTopOrBottomSurface(誘導実績X, 誘導実績Y, 誘導実績Z, 実績_杭径, EmpColor, Nothing, True)
@@ -89,25 +89,25 @@ Partial Public Class frm_main
 		GL.EndList()
 		' Entry 0 is always the empty-dig band. Later code skips it with Skip(1), and "Count > 1"
 		' means at least one measured band exists.
-		d1s.Add(New w(Of Decimal, Decimal, Color, Decimal)(誘導実績Z, 誘導実績Z - 実績_空掘長, EmpColor, 1))
+		bands.Add(New DepthBand(Of Decimal, Decimal, Color, Decimal)(誘導実績Z, 誘導実績Z - 実績_空掘長, EmpColor, 1))
 
-		Dim SlimePos As Integer = m_YF_Model.設定.表示項目切替_色
-		Dim PaintPos As Integer = m_YF_Model.設定.表示項目切替_縞
-		Dim SlimeSettings As YFIND_Model.YFINDSettings.Data() = m_YF_Model.設定.DataJaggedArray(SlimePos)
-		Dim PaintSettings As YFIND_Model.YFINDSettings.Data() = m_YF_Model.設定.DataJaggedArray(PaintPos)
-		' Each column is a 0.1 m step. Assigning 五杭ごと = 下セン_終 at the end makes Next resume at the
+		Dim ColorPos As Integer = m_YF_Model.設定.表示項目切替_色
+		Dim StripePos As Integer = m_YF_Model.設定.表示項目切替_縞
+		Dim ColorSettings As YFIND_Model.YFINDSettings.Data() = m_YF_Model.設定.DataJaggedArray(ColorPos)
+		Dim StripeSettings As YFIND_Model.YFINDSettings.Data() = m_YF_Model.設定.DataJaggedArray(StripePos)
+		' Each column is a 0.1 m step. Assigning 列 = 帯_終 at the end makes Next resume at the
 		' first column after the merged run.
-		For 五杭ごと = 0 To PileData.GetLength(1) - 1
-			Dim 下セン_起 As Integer = 五杭ごと
-			Dim 下セン_終 As Integer
-			Col = 五杭ごと
+		For 列 = 0 To PileData.GetLength(1) - 1
+			Dim 帯_起 As Integer = 列
+			Dim 帯_終 As Integer
+			Col = 列
 			Do
-				' Neighbouring columns merge while their slime colour matches and either stripes
+				' Neighbouring columns merge while their colours match and either stripes
 				' are hidden or both stripe rates are equal and exactly 0 or 1. Columns with a
 				' partial rate always stay on their own.
 				If Col + 1 <= PileData.GetLength(1) - 1 Then
-					If PaintColor(Val(PileData(SlimePos, Col)), SlimeSettings) = PaintColor(Val(PileData(SlimePos, Col + 1)), SlimeSettings) Then
-						If m_YF_Model.設定.chk_縞非表示 OrElse (ReachedRate(Val(PileData(PaintPos, Col)), PaintSettings) = ReachedRate(Val(PileData(PaintPos, Col + 1)), PaintSettings) AndAlso {0D, 1D}.Contains(ReachedRate(Val(PileData(PaintPos, Col)), PaintSettings))) Then
+					If PaintColor(Val(PileData(ColorPos, Col)), ColorSettings) = PaintColor(Val(PileData(ColorPos, Col + 1)), ColorSettings) Then
+						If m_YF_Model.設定.chk_縞非表示 OrElse (ReachedRate(Val(PileData(StripePos, Col)), StripeSettings) = ReachedRate(Val(PileData(StripePos, Col + 1)), StripeSettings) AndAlso {0D, 1D}.Contains(ReachedRate(Val(PileData(StripePos, Col)), StripeSettings))) Then
 							Col += 1
 							Continue Do
 						End If
@@ -115,81 +115,81 @@ Partial Public Class frm_main
 				End If
 				Exit Do
 			Loop
-			下セン_終 = Col
+			帯_終 = Col
 
 			' Column indexes become metres and are clamped to the measured empty-dig length and
 			' the graph depth. For example, columns 12–15 give 1.2 m to 1.6 m.
-			Dim 下セン深度1 As Decimal = Math.Max(下セン_起 / 10.0, 実績_空掘長)
-			Dim 下セン深度2 As Decimal = Math.Min((下セン_終 + 1) / 10.0, m_MaxDepth)
+			Dim 帯深度1 As Decimal = Math.Max(帯_起 / 10.0, 実績_空掘長)
+			Dim 帯深度2 As Decimal = Math.Min((帯_終 + 1) / 10.0, MaxDepth)
 			' Colour and stripe rate come from the first column of the run.
-			Dim 下セン色 As Color = PaintColor(Val(PileData(SlimePos, 五杭ごと)), SlimeSettings)
-			' With stripes hidden, the rate is 1, so the whole band takes the slime colour.
-			Dim 下セン縞度 As Decimal = If(m_YF_Model.設定.chk_縞非表示, 1D, ReachedRate(Val(PileData(PaintPos, 五杭ごと)), PaintSettings))
+			Dim 帯色 As Color = PaintColor(Val(PileData(ColorPos, 列)), ColorSettings)
+			' With stripes hidden, the rate is 1, so the whole band takes the colour.
+			Dim 帯縞度 As Decimal = If(m_YF_Model.設定.chk_縞非表示, 1D, ReachedRate(Val(PileData(StripePos, 列)), StripeSettings))
 			' Bands that end up empty or inverted after clamping are skipped.
-			If Math.Max(実績_空掘長, 下セン深度1) < 下セン深度2 Then d1s.Add(New w(Of Decimal, Decimal, Color, Decimal)(誘導実績Z - 下セン深度1, 誘導実績Z - 下セン深度2, 下セン色, 下セン縞度))
-			五杭ごと = 下セン_終
+			If Math.Max(実績_空掘長, 帯深度1) < 帯深度2 Then bands.Add(New DepthBand(Of Decimal, Decimal, Color, Decimal)(誘導実績Z - 帯深度1, 誘導実績Z - 帯深度2, 帯色, 帯縞度))
+			列 = 帯_終
 		Next
 
 		'実績側
-		m_DisplayLists.実績_上面_合否有(Row) = GL.GenLists(1)
-		GL.NewList(m_DisplayLists.実績_上面_合否有(Row), ListMode.Compile)
-		If d1s.Count > 1 Then
-			Dim d1_1 As w(Of Decimal, Decimal, Color, Decimal) = d1s.Skip(1).First()
-			CylinderTopOrBottomSurface(誘導実績X, 誘導実績Y, d1_1.深度1, 実績_杭径, d1_1.項目1, 合否判定, False)
+		DisplayLists.実績_上面_合否有(Row) = GL.GenLists(1)
+		GL.NewList(DisplayLists.実績_上面_合否有(Row), ListMode.Compile)
+		If bands.Count > 1 Then
+			Dim band As DepthBand(Of Decimal, Decimal, Color, Decimal) = bands.Skip(1).First()
+			CylinderTopOrBottomSurface(誘導実績X, 誘導実績Y, band.深度1, 実績_杭径, band.項目1, 合否判定, False)
 		End If
 		GL.EndList()
 
-		m_DisplayLists.実績_上面_合否無(Row) = GL.GenLists(1)
-		GL.NewList(m_DisplayLists.実績_上面_合否無(Row), ListMode.Compile)
-		If d1s.Count > 1 Then
-			Dim d1_1 As w(Of Decimal, Decimal, Color, Decimal) = d1s.Skip(1).First()
-			CylinderTopOrBottomSurface(誘導実績X, 誘導実績Y, d1_1.深度1, 実績_杭径, d1_1.項目1, Nothing, False)
+		DisplayLists.実績_上面_合否無(Row) = GL.GenLists(1)
+		GL.NewList(DisplayLists.実績_上面_合否無(Row), ListMode.Compile)
+		If bands.Count > 1 Then
+			Dim band As DepthBand(Of Decimal, Decimal, Color, Decimal) = bands.Skip(1).First()
+			CylinderTopOrBottomSurface(誘導実績X, 誘導実績Y, band.深度1, 実績_杭径, band.項目1, Nothing, False)
 		End If
 		GL.EndList()
 
-		m_DisplayLists.実績_側面下面(Row) = GL.GenLists(1)
-		GL.NewList(m_DisplayLists.実績_側面下面(Row), ListMode.Compile)
-		For Each d1_1 In d1s.Skip(1)
+		DisplayLists.実績_側面下面(Row) = GL.GenLists(1)
+		GL.NewList(DisplayLists.実績_側面下面(Row), ListMode.Compile)
+		For Each band In bands.Skip(1)
 			' The upper fraction 項目2 of the band gets its colour, and the rest is Silver. For a
 			' band from Z −1.0 to −2.0 with rate 0.3, the split is at −1.3.
-			CylinderSideSurface(誘導実績X, 誘導実績Y, d1_1.深度1, d1_1.深度1 - (d1_1.深度1 - d1_1.深度2) * d1_1.項目2, 実績_杭径, d1_1.項目1)
-			CylinderSideSurface(誘導実績X, 誘導実績Y, d1_1.深度1 - (d1_1.深度1 - d1_1.深度2) * d1_1.項目2, d1_1.深度2, 実績_杭径, Color.Silver)
+			CylinderSideSurface(誘導実績X, 誘導実績Y, band.深度1, band.深度1 - (band.深度1 - band.深度2) * band.項目2, 実績_杭径, band.項目1)
+			CylinderSideSurface(誘導実績X, 誘導実績Y, band.深度1 - (band.深度1 - band.深度2) * band.項目2, band.深度2, 実績_杭径, Color.Silver)
 		Next
-		If d1s.Count > 1 Then
-			Dim d1_n As w(Of Decimal, Decimal, Color, Decimal) = d1s.Last()
-			CylinderTopOrBottomSurface(誘導実績X, 誘導実績Y, d1_n.深度2, 実績_杭径, d1_n.項目1, Nothing, True)
-			m_位置(Row).Bottom_実績 = CDbl(d1_n.深度2)
-			m_位置(Row).Bottom_実績_計画深度部 = CDbl(d1_n.深度2)
+		If bands.Count > 1 Then
+			Dim lastBand As DepthBand(Of Decimal, Decimal, Color, Decimal) = bands.Last()
+			CylinderTopOrBottomSurface(誘導実績X, 誘導実績Y, lastBand.深度2, 実績_杭径, lastBand.項目1, Nothing, True)
+			位置(Row).Bottom_実績 = CDbl(lastBand.深度2)
+			位置(Row).Bottom_実績_計画深度部 = CDbl(lastBand.深度2)
 		End If
 		GL.EndList()
 
 		'実績 から計画の深さの分まで
-		If d1s.Count > 0 AndAlso d1s.Last().深度2 > 誘導目標Z - 空堀長 - 改良長 Then m_位置(Row).Bottom_実績_計画深度部 = CDbl(誘導目標Z - 空堀長 - 改良長)
-		m_DisplayLists.実績_計画深度部_面(Row) = GL.GenLists(1)
-		GL.NewList(m_DisplayLists.実績_計画深度部_面(Row), ListMode.Compile)
-		If d1s.Count > 0 Then
-			Dim d1_n As w(Of Decimal, Decimal, Color, Decimal) = d1s.Last()
-			If d1_n.深度2 > 誘導目標Z - 空堀長 - 改良長 Then
+		If bands.Count > 0 AndAlso bands.Last().深度2 > 誘導目標Z - 空堀長 - 改良長 Then 位置(Row).Bottom_実績_計画深度部 = CDbl(誘導目標Z - 空堀長 - 改良長)
+		DisplayLists.実績_計画深度部_面(Row) = GL.GenLists(1)
+		GL.NewList(DisplayLists.実績_計画深度部_面(Row), ListMode.Compile)
+		If bands.Count > 0 Then
+			Dim lastBand As DepthBand(Of Decimal, Decimal, Color, Decimal) = bands.Last()
+			If lastBand.深度2 > 誘導目標Z - 空堀長 - 改良長 Then
 				' The planned-radius cap is needed only when the measured radius is smaller.
 				' Otherwise the measured bottom cap at the same Z is at least as wide.
-				If 実績_杭径 < 杭径 Then CylinderTopOrBottomSurface(誘導実績X, 誘導実績Y, d1_n.深度2, 杭径, PlanColor, Nothing, False)
-				CylinderSideSurface(誘導実績X, 誘導実績Y, d1_n.深度2, 誘導目標Z - 空堀長 - 改良長, 杭径, PlanColor)
+				If 実績_杭径 < 杭径 Then CylinderTopOrBottomSurface(誘導実績X, 誘導実績Y, lastBand.深度2, 杭径, PlanColor, Nothing, False)
+				CylinderSideSurface(誘導実績X, 誘導実績Y, lastBand.深度2, 誘導目標Z - 空堀長 - 改良長, 杭径, PlanColor)
 				CylinderTopOrBottomSurface(誘導実績X, 誘導実績Y, 誘導目標Z - 空堀長 - 改良長, 杭径, PlanColor, Nothing, True)
 			End If
 		End If
 		GL.EndList()
 
 		'杭頭
-		m_DisplayLists.計画_空掘_上面_面(Row) = GL.GenLists(1)
-		GL.NewList(m_DisplayLists.計画_空掘_上面_面(Row), ListMode.Compile)
+		DisplayLists.計画_空掘_上面_面(Row) = GL.GenLists(1)
+		GL.NewList(DisplayLists.計画_空掘_上面_面(Row), ListMode.Compile)
 		If 空堀長 > 0 Then
 			CylinderTopOrBottomSurface(誘導目標X, 誘導目標Y, 誘導目標Z, 杭径, EmpColor, Nothing, False)
 		End If
 		GL.EndList()
 
 		'空堀部側面
-		m_DisplayLists.計画_空掘_側面下面_面(Row) = GL.GenLists(1)
-		GL.NewList(m_DisplayLists.計画_空掘_側面下面_面(Row), ListMode.Compile)
+		DisplayLists.計画_空掘_側面下面_面(Row) = GL.GenLists(1)
+		GL.NewList(DisplayLists.計画_空掘_側面下面_面(Row), ListMode.Compile)
 		CylinderSideSurface(誘導目標X, 誘導目標Y, 誘導目標Z, 誘導目標Z - 空堀長, 杭径, EmpColor)
 		If 空堀長 > 0 Then
 			CylinderTopOrBottomSurface(誘導目標X, 誘導目標Y, 誘導目標Z, 杭径, EmpColor, Nothing, True)
@@ -197,16 +197,16 @@ Partial Public Class frm_main
 		GL.EndList()
 
 		'最上部
-		m_DisplayLists.計画_上面_面(Row) = GL.GenLists(1)
-		GL.NewList(m_DisplayLists.計画_上面_面(Row), ListMode.Compile)
+		DisplayLists.計画_上面_面(Row) = GL.GenLists(1)
+		GL.NewList(DisplayLists.計画_上面_面(Row), ListMode.Compile)
 		' Both cap orientations are compiled at the same Z. 計画のみ2D draws this list alone.
 		CylinderTopOrBottomSurface(誘導目標X, 誘導目標Y, 誘導目標Z - 空堀長, 杭径, PlanColor, Nothing, False)
 		CylinderTopOrBottomSurface(誘導目標X, 誘導目標Y, 誘導目標Z - 空堀長, 杭径, PlanColor, Nothing, True)
 		GL.EndList()
 
 		'最下面
-		m_DisplayLists.計画_側面下面_面(Row) = GL.GenLists(1)
-		GL.NewList(m_DisplayLists.計画_側面下面_面(Row), ListMode.Compile)
+		DisplayLists.計画_側面下面_面(Row) = GL.GenLists(1)
+		GL.NewList(DisplayLists.計画_側面下面_面(Row), ListMode.Compile)
 		CylinderSideSurface(誘導目標X, 誘導目標Y, 誘導目標Z - 空堀長, 誘導目標Z - 空堀長 - 改良長, 杭径, PlanColor)
 		CylinderTopOrBottomSurface(誘導目標X, 誘導目標Y, 誘導目標Z - 空堀長 - 改良長, 杭径, PlanColor, Nothing, True)
 		GL.EndList()
@@ -216,29 +216,29 @@ Partial Public Class frm_main
 		If FormLoading Then
 			'ワイヤフレームの表示がoff時 計画用
 			'実績 から計画の深さの分まで
-			m_DisplayLists.実績_計画深度部_線(Row) = GL.GenLists(1)
-			GL.NewList(m_DisplayLists.実績_計画深度部_線(Row), ListMode.Compile)
-			If d1s.Count > 0 Then
-				Dim d1_n As w(Of Decimal, Decimal, Color, Decimal) = d1s.Last()
-				If d1_n.深度2 > 誘導目標Z - 空堀長 - 改良長 Then
-					If 実績_杭径 < 杭径 Then CylinderTopOrBottomLine(誘導実績X, 誘導実績Y, d1_n.深度2, 杭径)
-					CylinderSideLine(誘導実績X, 誘導実績Y, d1_n.深度2, 誘導目標Z - 空堀長 - 改良長, 杭径)
+			DisplayLists.実績_計画深度部_線(Row) = GL.GenLists(1)
+			GL.NewList(DisplayLists.実績_計画深度部_線(Row), ListMode.Compile)
+			If bands.Count > 0 Then
+				Dim lastBand As DepthBand(Of Decimal, Decimal, Color, Decimal) = bands.Last()
+				If lastBand.深度2 > 誘導目標Z - 空堀長 - 改良長 Then
+					If 実績_杭径 < 杭径 Then CylinderTopOrBottomLine(誘導実績X, 誘導実績Y, lastBand.深度2, 杭径)
+					CylinderSideLine(誘導実績X, 誘導実績Y, lastBand.深度2, 誘導目標Z - 空堀長 - 改良長, 杭径)
 					CylinderTopOrBottomLine(誘導実績X, 誘導実績Y, 誘導目標Z - 空堀長 - 改良長, 杭径)
 				End If
 			End If
 			GL.EndList()
 
 			'杭頭
-			m_DisplayLists.計画_空掘_上面_線(Row) = GL.GenLists(1)
-			GL.NewList(m_DisplayLists.計画_空掘_上面_線(Row), ListMode.Compile)
+			DisplayLists.計画_空掘_上面_線(Row) = GL.GenLists(1)
+			GL.NewList(DisplayLists.計画_空掘_上面_線(Row), ListMode.Compile)
 			If 空堀長 > 0 Then
 				CylinderTopOrBottomLine(誘導目標X, 誘導目標Y, 誘導目標Z, 杭径)
 			End If
 			GL.EndList()
 
 			'空堀部側面
-			m_DisplayLists.計画_空掘_側面下面_線(Row) = GL.GenLists(1)
-			GL.NewList(m_DisplayLists.計画_空掘_側面下面_線(Row), ListMode.Compile)
+			DisplayLists.計画_空掘_側面下面_線(Row) = GL.GenLists(1)
+			GL.NewList(DisplayLists.計画_空掘_側面下面_線(Row), ListMode.Compile)
 			CylinderSideLine(誘導目標X, 誘導目標Y, 誘導目標Z, 誘導目標Z - 空堀長, 杭径)
 			If 空堀長 > 0 Then
 				CylinderTopOrBottomLine(誘導目標X, 誘導目標Y, 誘導目標Z - 空堀長, 杭径)
@@ -246,14 +246,14 @@ Partial Public Class frm_main
 			GL.EndList()
 
 			'最上部
-			m_DisplayLists.計画_上面_線(Row) = GL.GenLists(1)
-			GL.NewList(m_DisplayLists.計画_上面_線(Row), ListMode.Compile)
+			DisplayLists.計画_上面_線(Row) = GL.GenLists(1)
+			GL.NewList(DisplayLists.計画_上面_線(Row), ListMode.Compile)
 			CylinderTopOrBottomLine(誘導目標X, 誘導目標Y, 誘導目標Z - 空堀長, 杭径)
 			GL.EndList()
 
 			'最下面
-			m_DisplayLists.計画_側面下面_線(Row) = GL.GenLists(1)
-			GL.NewList(m_DisplayLists.計画_側面下面_線(Row), ListMode.Compile)
+			DisplayLists.計画_側面下面_線(Row) = GL.GenLists(1)
+			GL.NewList(DisplayLists.計画_側面下面_線(Row), ListMode.Compile)
 			CylinderSideLine(誘導目標X, 誘導目標Y, 誘導目標Z - 空堀長, 誘導目標Z - 空堀長 - 改良長, 杭径)
 			CylinderTopOrBottomLine(誘導目標X, 誘導目標Y, 誘導目標Z - 空堀長 - 改良長, 杭径)
 			GL.EndList()

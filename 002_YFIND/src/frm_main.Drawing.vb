@@ -56,10 +56,10 @@ Partial Public Class frm_main
 
 
                 '「トレース」
-                If sht_杭一覧(lc.trace, i).Value <> 1 Then Continue For
+                If sht_杭一覧(sht_杭一覧_Col.表示, i).Value <> 1 Then Continue For
 
-                Dim check = TypeOf sht_杭一覧(lc.check, i).Editor Is CheckBoxEditor
-                Dim bCheck = check AndAlso (sht_杭一覧(lc.check, i).Value = 1)
+                Dim check = TypeOf sht_杭一覧(sht_杭一覧_Col.実績データ表示, i).Editor Is CheckBoxEditor
+                Dim bCheck = check AndAlso (sht_杭一覧(sht_杭一覧_Col.実績データ表示, i).Value = 1)
                 Dim bActual As Boolean
                 ' In plan-and-actual mode a checked row shows actual. In actual-only mode any row
                 ' with a checkbox does, and rows without one are skipped.

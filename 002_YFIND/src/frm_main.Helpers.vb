@@ -111,10 +111,10 @@ Partial Public Class frm_main
     End Sub
 
     Private Sub MakeImages()
-        Dim PictureControls = New ab(Of Control, PictureBox)() {
-            New ab(Of Control, PictureBox)(sht_杭一覧, pic_sht_杭一覧),
-            New ab(Of Control, PictureBox)(sht_項目1, pic_sht_項目1),
-            New ab(Of Control, PictureBox)(tlp_杭一覧_項目, pic_tlp_杭一覧_項目)
+        Dim PictureControls = New ControlPicturePair(Of Control, PictureBox)() {
+            New ControlPicturePair(Of Control, PictureBox)(sht_杭一覧, pic_sht_杭一覧),
+            New ControlPicturePair(Of Control, PictureBox)(sht_項目1, pic_sht_項目1),
+            New ControlPicturePair(Of Control, PictureBox)(tlp_杭一覧_項目, pic_tlp_杭一覧_項目)
         }
 
         For Each ctr In PictureControls
@@ -128,10 +128,10 @@ Partial Public Class frm_main
     End Sub
 
     Private Sub DisposeImages()
-        Dim PictureControls = New ab(Of Control, PictureBox)() {
-            New ab(Of Control, PictureBox)(sht_杭一覧, pic_sht_杭一覧),
-            New ab(Of Control, PictureBox)(sht_項目1, pic_sht_項目1),
-            New ab(Of Control, PictureBox)(tlp_杭一覧_項目, pic_tlp_杭一覧_項目)
+        Dim PictureControls = New ControlPicturePair(Of Control, PictureBox)() {
+            New ControlPicturePair(Of Control, PictureBox)(sht_杭一覧, pic_sht_杭一覧),
+            New ControlPicturePair(Of Control, PictureBox)(sht_項目1, pic_sht_項目1),
+            New ControlPicturePair(Of Control, PictureBox)(tlp_杭一覧_項目, pic_tlp_杭一覧_項目)
         }
 
         For Each ctr In PictureControls
