@@ -47,7 +47,7 @@ Public Class frm_Colors
         pic.BackColor = Color.FromArgb(trk_R.Value, trk_G.Value, trk_B.Value)
     End Sub
 
-    Private Sub Set_PalleteColor()
+    Private Sub Set_PaletteColor()
         ' Each strip sweeps its own channel from 0 to 255 with the other two at their current
         ' values, as in frm_DisplaySettings.
         For Each pic As PictureBox In {pic_R, pic_G, pic_B}
@@ -86,7 +86,7 @@ Public Class frm_Colors
         pic_PlaneColor3.BackColor = Color.FromArgb(config.PlaneColor3)
 
         Set_TrackBar_Color()
-        Set_PalleteColor()
+        Set_PaletteColor()
     End Sub
 
     ''' <summary>
@@ -124,6 +124,6 @@ Public Class frm_Colors
     End Sub
 
     Private Sub trk_ValueChanged(sender As Object, e As EventArgs) Handles trk_R.ValueChanged, trk_G.ValueChanged, trk_B.ValueChanged
-        Set_PalleteColor()
+        Set_PaletteColor()
     End Sub
 End Class

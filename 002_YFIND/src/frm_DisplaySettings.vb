@@ -79,7 +79,7 @@ Check:
     End Sub
 
 
-    Private Sub Set_PalleteColor()
+    Private Sub Set_PaletteColor()
         ' Each strip shows the full 0–255 sweep of its own channel with the other two held at
         ' their current values, previewing the result of moving that slider.
         For Each pic As PictureBox In {pic_R, pic_G, pic_B}.ToList
@@ -102,10 +102,10 @@ Check:
             Dim g As Graphics = Graphics.FromImage(pic.Image)
             ' The Red and Blue given here are overridden by InterpolationColors below.
             Dim b As New System.Drawing.Drawing2D.LinearGradientBrush(g.VisibleClipBounds, Color.Red, Color.Blue, System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
-            Dim convel As New System.Drawing.Drawing2D.ColorBlend
-            convel.Positions = New Single() {0.0F, 1.0F}
-            convel.Colors = New Color() {color1, color2}
-            b.InterpolationColors = convel
+            Dim colorBlend As New System.Drawing.Drawing2D.ColorBlend
+            colorBlend.Positions = New Single() {0.0F, 1.0F}
+            colorBlend.Colors = New Color() {color1, color2}
+            b.InterpolationColors = colorBlend
 
             g.FillRectangle(b, g.VisibleClipBounds)
             b.Dispose()
@@ -428,7 +428,7 @@ Check:
     End Sub
 
     Private Sub trk_ValueChanged(sender As Object, e As EventArgs) Handles trk_B.ValueChanged, trk_G.ValueChanged, trk_R.ValueChanged
-        Call Set_PalleteColor()
+        Call Set_PaletteColor()
     End Sub
 
     Private Sub chk_縞非表示_CheckedChanged(sender As Object, e As EventArgs) Handles chk_縞非表示.CheckedChanged

@@ -72,13 +72,13 @@ Public Class frm_Item
         Me.m_main.sht_杭一覧.Redraw = True
 
         '' 親フォームを取得
-        Dim m_mainF As Form = Me.m_main.sht_杭一覧.FindForm
+        Dim sheetForm As Form = Me.m_main.sht_杭一覧.FindForm
 
         ' When the sheet sits in a different form, that window is sized to 50 plus the widths of
         ' all visible columns; visible widths 80, 60 and 100 give 290.
-        If m_mainF IsNot Me.m_main Then
+        If sheetForm IsNot Me.m_main Then
             '' フォームのサイズ変更
-            m_mainF.Width = 50 + Enumerable.Range(0, Me.m_main.sht_杭一覧.MaxColumns).Where(Function(Col) Not Me.m_main.sht_杭一覧.Columns(Col).Hidden).Sum(Function(Col) Me.m_main.sht_杭一覧.Columns(Col).Width)
+            sheetForm.Width = 50 + Enumerable.Range(0, Me.m_main.sht_杭一覧.MaxColumns).Where(Function(Col) Not Me.m_main.sht_杭一覧.Columns(Col).Hidden).Sum(Function(Col) Me.m_main.sht_杭一覧.Columns(Col).Width)
         End If
 
         '' ダイアログをOK扱いで終了
@@ -91,13 +91,13 @@ Public Class frm_Item
     End Sub
 
     Private Sub btn_初期値_Click(sender As Object, e As EventArgs) Handles btn_初期値.Click
-        Dim msi = {chk_日付, chk_施工実績_改良体天端深度Hm, chk_施工実績_改良長m, chk_合否判定}
+        Dim 初期表示 = {chk_日付, chk_施工実績_改良体天端深度Hm, chk_施工実績_改良長m, chk_合否判定}
 
         '' チェックボックスの状態を反映
         Me.m_ItemList.ForEach(Sub(d)
                                   ' Only the boxes change here; the sheet changes when OK is
                                   ' pressed.
-                                  d.chkBox.Checked = msi.Contains(d.chkBox)
+                                  d.chkBox.Checked = 初期表示.Contains(d.chkBox)
                               End Sub)
     End Sub
 End Class

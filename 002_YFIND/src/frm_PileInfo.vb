@@ -33,21 +33,21 @@ Public Class frm_PileInfo
 
         For Each sht In shts
             sht.sht.MaxRows = 0
-            Dim m_Datas = f_main.m_YF_Model.設定.DataJaggedArray(sht.項目)
+            Dim datas = f_main.m_YF_Model.設定.DataJaggedArray(sht.項目)
 
-            Dim Min = CInt(m_Datas.First.ItemValue)
-            Dim Max = CInt(m_Datas.Last.ItemValue)
-            For i As Integer = 0 To m_Datas.Count - 1
+            Dim Min = CInt(datas.First.ItemValue)
+            Dim Max = CInt(datas.Last.ItemValue)
+            For i As Integer = 0 To datas.Count - 1
                 sht.sht.MaxRows += 1
                 Dim row = sht.sht.MaxRows - 1
-                sht.sht(0, row).BackColor = Color.FromArgb(CInt(m_Datas(i).ItemValue))
+                sht.sht(0, row).BackColor = Color.FromArgb(CInt(datas(i).ItemValue))
                 ' Middle rows count down from the top, so five entries read 下限値, 中間値3, 中間値2, 中間値1,
                 ' 上限値.
-                sht.sht(1, row).Text = If(i = 0, "下限値", If(i = m_Datas.Count - 1, "上限値", $"中間値{m_Datas.Count - 1 - i}"))
-                sht.sht(0, row).BackColor = Color.FromArgb(m_Datas(i).PileColor)
+                sht.sht(1, row).Text = If(i = 0, "下限値", If(i = datas.Count - 1, "上限値", $"中間値{datas.Count - 1 - i}"))
+                sht.sht(0, row).BackColor = Color.FromArgb(datas(i).PileColor)
                 ' Evenly spaces the thresholds between the first and last setting values; e.g. Min
                 ' 0, Max 100, five entries gives 0, 25, 50, 75, 100.
-                sht.sht(2, row).Value = Math.Round(Min + ((Max - Min) * row) / (m_Datas.Count - 1))
+                sht.sht(2, row).Value = Math.Round(Min + ((Max - Min) * row) / (datas.Count - 1))
             Next
         Next
 
@@ -59,10 +59,10 @@ Public Class frm_PileInfo
                 .Item(0, data.Row).Text = frm_main.Get号棟(data.pile)
                 .Item(1, data.Row).Text = frm_main.Get杭番(data.pile)
                 .Item(2, data.Row).Text = frm_main.Get実績_改良長(data.pile)
-                Dim m_PileData(,) = f_main.m_PileDatas(data.Row)
+                Dim pileData(,) = f_main.m_PileDatas(data.Row)
                 ' Takes the last 50 columns of row 5, dropping negative indices when there are
                 ' fewer than 50 columns.
-                Dim qry = (From idx In Enumerable.Range(m_PileData.GetLength(1) - 50, 50) Where idx >= 0 Select CType(Val(m_PileData(5, idx)), Decimal?))
+                Dim qry = (From idx In Enumerable.Range(pileData.GetLength(1) - 50, 50) Where idx >= 0 Select CType(Val(pileData(5, idx)), Decimal?))
                 ' A recorded 着底トルク wins; otherwise the peak of those readings is shown, or nothing
                 ' when there are none.
                 .Item(3, data.Row).Value = If(data.pile.着底トルク, If(qry.Count <= 0, CType(Nothing, Decimal?), qry.Max))

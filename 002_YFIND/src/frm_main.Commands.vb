@@ -102,22 +102,22 @@ Partial Public Class frm_main
             If saveFileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' The extension is compared in lower case. Any extension other than the four
                 ' listed, such as ".jpeg" or ".tif", leaves the format as BMP.
-                Dim ex As String = IO.Path.GetExtension(saveFileDialog.FileName).ToLower
-                Dim fomat As System.Drawing.Imaging.ImageFormat = System.Drawing.Imaging.ImageFormat.Bmp
-                Select Case ex
+                Dim extension As String = IO.Path.GetExtension(saveFileDialog.FileName).ToLower
+                Dim imageFormat As System.Drawing.Imaging.ImageFormat = System.Drawing.Imaging.ImageFormat.Bmp
+                Select Case extension
                     Case ".jpg"
-                        fomat = System.Drawing.Imaging.ImageFormat.Jpeg
+                        imageFormat = System.Drawing.Imaging.ImageFormat.Jpeg
 
                     Case ".png"
-                        fomat = System.Drawing.Imaging.ImageFormat.Png
+                        imageFormat = System.Drawing.Imaging.ImageFormat.Png
 
                     Case ".tiff"
-                        fomat = System.Drawing.Imaging.ImageFormat.Tiff
+                        imageFormat = System.Drawing.Imaging.ImageFormat.Tiff
 
                     Case ".bmp"
-                        fomat = System.Drawing.Imaging.ImageFormat.Bmp
+                        imageFormat = System.Drawing.Imaging.ImageFormat.Bmp
                 End Select
-                bmp.Save(saveFileDialog.FileName, fomat)
+                bmp.Save(saveFileDialog.FileName, imageFormat)
             End If
             saveFileDialog.Dispose()
             bmp.Dispose()
@@ -241,7 +241,7 @@ Partial Public Class frm_main
         Set杭一覧_表示(e.Column)
     End Sub
 
-    Private Sub sht_杭一覧_Click(sender As Object, e As EventArgs) Handles sht_杭一覧.EnteredCell
+    Private Sub sht_杭一覧_EnteredCell(sender As Object, e As EventArgs) Handles sht_杭一覧.EnteredCell
         ' Cell entry redraws the view, except while loading.
         If Not m_NowLoading Then
             glc_3D.Invalidate()

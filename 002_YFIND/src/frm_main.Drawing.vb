@@ -49,7 +49,7 @@ Partial Public Class frm_main
             With RibbonTrackBar号棟杭番サイズ
                 ' Scales the diameter-to-text-length ratio from 1x at the track bar minimum to 3x
                 ' at its maximum; midway gives 2x.
-                dblSize = (1 + 2 * (.Value - .Minimum) / (.Maximum - .Minimum)) * m_MaxDiamater / m_MaxPileTextLength
+                dblSize = (1 + 2 * (.Value - .Minimum) / (.Maximum - .Minimum)) * m_MaxDiameter / m_MaxPileTextLength
             End With
 
             For i = 0 To m_YF_Model.杭.Count - 1
@@ -84,10 +84,10 @@ Partial Public Class frm_main
                 arr杭vector_label.Add(New With {.v中心 = v_center, .str号棟杭番 = str号棟杭番})
             Next
 
-            Dim collor_Number = Color.FromArgb(m_YF_Model.設定.NumberColor)
+            Dim color_Number = Color.FromArgb(m_YF_Model.設定.NumberColor)
 
             GL.LineWidth(1)
-            GL.Color3(collor_Number)
+            GL.Color3(color_Number)
             GL.Begin(PrimitiveType.Lines)
             For Each it In arr杭vector_label
                 GL.Vertex3(it.v中心)
@@ -140,7 +140,7 @@ Partial Public Class frm_main
 
             'ボーダーライン
             GL.LineWidth(10 ^ -7)
-            GL.Color3(collor_Number)
+            GL.Color3(color_Number)
             For Each it In arr杭vector_label
                 Dim label_length = LenB(it.str号棟杭番)
                 Dim vBottom As Vector3 = it.v中心 + (vr * -(label_length / 2) + vu * -1) * dblSize
@@ -173,8 +173,8 @@ Partial Public Class frm_main
             End If
 
             '１メートル枠
-            Dim vc As Vector3 = Me.BaseVectorRight()
-            Dim vr As Vector3 = Me.BaseVectorUp()
+            Dim vr As Vector3 = Me.BaseVectorRight()
+            Dim vu As Vector3 = Me.BaseVectorUp()
             Dim vd As Vector3 = Me.BaseVectorFront()
 
 
@@ -190,11 +190,11 @@ Partial Public Class frm_main
             ' Pads the pile extent by 0.75 of the largest diameter plus 0.5, then takes the padded
             ' corner farthest along the view direction; on a tie, the one farthest left on screen.
             ' All depth labels stack on that vertical edge.
-            Dim v_left_far As Vector3 = {New Vector3(m_Min_X - m_MaxDiamater * 0.75 - 0.5, m_Min_Y - m_MaxDiamater * 0.75 - 0.5, 0),
-                                         New Vector3(m_Min_X - m_MaxDiamater * 0.75 - 0.5, m_Max_Y + m_MaxDiamater * 0.75 + 0.5, 0),
-                                         New Vector3(m_Max_X + m_MaxDiamater * 0.75 + 0.5, m_Min_Y - m_MaxDiamater * 0.75 - 0.5, 0),
-                                         New Vector3(m_Max_X + m_MaxDiamater * 0.75 + 0.5, m_Max_Y + m_MaxDiamater * 0.75 + 0.5, 0)}.OrderByDescending(Function(x) Vector3.Dot(x, vd)) _
-                                                        .ThenByDescending(Function(x) -Vector3.Dot(x, vc)).ElementAtOrDefault(0)
+            Dim v_left_far As Vector3 = {New Vector3(m_Min_X - m_MaxDiameter * 0.75 - 0.5, m_Min_Y - m_MaxDiameter * 0.75 - 0.5, 0),
+                                         New Vector3(m_Min_X - m_MaxDiameter * 0.75 - 0.5, m_Max_Y + m_MaxDiameter * 0.75 + 0.5, 0),
+                                         New Vector3(m_Max_X + m_MaxDiameter * 0.75 + 0.5, m_Min_Y - m_MaxDiameter * 0.75 - 0.5, 0),
+                                         New Vector3(m_Max_X + m_MaxDiameter * 0.75 + 0.5, m_Max_Y + m_MaxDiameter * 0.75 + 0.5, 0)}.OrderByDescending(Function(x) Vector3.Dot(x, vd)) _
+                                                        .ThenByDescending(Function(x) -Vector3.Dot(x, vr)).ElementAtOrDefault(0)
 
             Dim dblSize As Double
             With RibbonTrackBar深度サイズ
@@ -213,9 +213,9 @@ Partial Public Class frm_main
                 Dim text_length = LenB(str深度)
                 ' Width is a quarter unit per LenB unit, shifted left by half that, and the
                 ' half-unit height is centred on the corner.
-                Dim vBottom As Vector3 = v_left_far + (vc * -text_length / 8 + vr * -1 / 4) * dblSize
-                Dim vr_text As Vector3 = vc * text_length / 4 * dblSize
-                Dim vu_text As Vector3 = vr / 2 * dblSize
+                Dim vBottom As Vector3 = v_left_far + (vr * -text_length / 8 + vu * -1 / 4) * dblSize
+                Dim vr_text As Vector3 = vr * text_length / 4 * dblSize
+                Dim vu_text As Vector3 = vu / 2 * dblSize
                 Dim i2 = 0
                 For Each c As Char In str深度
                     Dim c_length = LenB(c)
@@ -247,9 +247,9 @@ Partial Public Class frm_main
                 v_left_far.Z = height - m_Max_Z
                 Dim str深度 = If(CType(RibbonComboBoxZ軸の設定.SelectedItem, C1.Win.Ribbon.RibbonItem) Is RibbonButton標高表示, height, m_Max_Z - height) & "m"
                 Dim text_length = LenB(str深度)
-                Dim vBottom As Vector3 = v_left_far + (vc * -text_length / 8 + vr * -1 / 4) * dblSize
-                Dim vr_text As Vector3 = vc * text_length / 4 * dblSize
-                Dim vu_text As Vector3 = vr / 2 * dblSize
+                Dim vBottom As Vector3 = v_left_far + (vr * -text_length / 8 + vu * -1 / 4) * dblSize
+                Dim vr_text As Vector3 = vr * text_length / 4 * dblSize
+                Dim vu_text As Vector3 = vu / 2 * dblSize
 
                 GL.Begin(PrimitiveType.LineLoop)
                 GL.Vertex3(vBottom)
@@ -336,9 +336,9 @@ Partial Public Class frm_main
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function BaseVectorUp() As Vector3
-        Dim vr As New Vector3(m_Cmr.Up)
-        vr.Normalize()
-        Return vr
+        Dim vu As New Vector3(m_Cmr.Up)
+        vu.Normalize()
+        Return vu
     End Function
 
     ''' <summary>
@@ -348,9 +348,9 @@ Partial Public Class frm_main
     ''' <remarks></remarks>
     Public Function BaseVectorRight() As Vector3
         ' Up crossed with the back direction gives right in a right-handed frame.
-        Dim vc As Vector3 = Vector3.Cross(m_Cmr.Up, m_Cmr.Eye - m_Cmr.Target) '基本位置でのX方向ベクトル
-        vc.Normalize()
-        Return vc
+        Dim vr As Vector3 = Vector3.Cross(m_Cmr.Up, m_Cmr.Eye - m_Cmr.Target) '基本位置でのX方向ベクトル
+        vr.Normalize()
+        Return vr
     End Function
 
     ''' <summary>
@@ -373,10 +373,10 @@ Partial Public Class frm_main
         ' Alpha 5 of 255 keeps each plane faint, so stacked planes only tint the view.
         GL.Color4(Color.FromArgb(5, clr))
         GL.Begin(PrimitiveType.Quads)
-        GL.Vertex3(m_Max_X + m_MaxDiamater * 0.75, m_Max_Y + m_MaxDiamater * 0.75, z)
-        GL.Vertex3(m_Min_X - m_MaxDiamater * 0.75, m_Max_Y + m_MaxDiamater * 0.75, z)
-        GL.Vertex3(m_Min_X - m_MaxDiamater * 0.75, m_Min_Y - m_MaxDiamater * 0.75, z)
-        GL.Vertex3(m_Max_X + m_MaxDiamater * 0.75, m_Min_Y - m_MaxDiamater * 0.75, z)
+        GL.Vertex3(m_Max_X + m_MaxDiameter * 0.75, m_Max_Y + m_MaxDiameter * 0.75, z)
+        GL.Vertex3(m_Min_X - m_MaxDiameter * 0.75, m_Max_Y + m_MaxDiameter * 0.75, z)
+        GL.Vertex3(m_Min_X - m_MaxDiameter * 0.75, m_Min_Y - m_MaxDiameter * 0.75, z)
+        GL.Vertex3(m_Max_X + m_MaxDiameter * 0.75, m_Min_Y - m_MaxDiameter * 0.75, z)
         GL.End()
 
     End Sub
@@ -385,10 +385,10 @@ Partial Public Class frm_main
         z = z - m_Max_Z
         GL.Color4(Color.FromArgb(5, clr))
         GL.Begin(PrimitiveType.Quads)
-        GL.Vertex3(m_Max_X + m_MaxDiamater * 0.75, m_Max_Y + m_MaxDiamater * 0.75, z)
-        GL.Vertex3(m_Max_X + m_MaxDiamater * 0.75, m_Min_Y - m_MaxDiamater * 0.75, z)
-        GL.Vertex3(m_Min_X - m_MaxDiamater * 0.75, m_Min_Y - m_MaxDiamater * 0.75, z)
-        GL.Vertex3(m_Min_X - m_MaxDiamater * 0.75, m_Max_Y + m_MaxDiamater * 0.75, z)
+        GL.Vertex3(m_Max_X + m_MaxDiameter * 0.75, m_Max_Y + m_MaxDiameter * 0.75, z)
+        GL.Vertex3(m_Max_X + m_MaxDiameter * 0.75, m_Min_Y - m_MaxDiameter * 0.75, z)
+        GL.Vertex3(m_Min_X - m_MaxDiameter * 0.75, m_Min_Y - m_MaxDiameter * 0.75, z)
+        GL.Vertex3(m_Min_X - m_MaxDiameter * 0.75, m_Max_Y + m_MaxDiameter * 0.75, z)
         GL.End()
     End Sub
 
@@ -397,10 +397,10 @@ Partial Public Class frm_main
         GL.LineWidth(1)
         GL.Color4(clr)
         GL.Begin(PrimitiveType.LineLoop)
-        GL.Vertex3(m_Max_X + m_MaxDiamater * 0.75, m_Max_Y + m_MaxDiamater * 0.75, z)
-        GL.Vertex3(m_Min_X - m_MaxDiamater * 0.75, m_Max_Y + m_MaxDiamater * 0.75, z)
-        GL.Vertex3(m_Min_X - m_MaxDiamater * 0.75, m_Min_Y - m_MaxDiamater * 0.75, z)
-        GL.Vertex3(m_Max_X + m_MaxDiamater * 0.75, m_Min_Y - m_MaxDiamater * 0.75, z)
+        GL.Vertex3(m_Max_X + m_MaxDiameter * 0.75, m_Max_Y + m_MaxDiameter * 0.75, z)
+        GL.Vertex3(m_Min_X - m_MaxDiameter * 0.75, m_Max_Y + m_MaxDiameter * 0.75, z)
+        GL.Vertex3(m_Min_X - m_MaxDiameter * 0.75, m_Min_Y - m_MaxDiameter * 0.75, z)
+        GL.Vertex3(m_Max_X + m_MaxDiameter * 0.75, m_Min_Y - m_MaxDiameter * 0.75, z)
         GL.End()
     End Sub
 

@@ -25,7 +25,7 @@ Partial Public Class frm_main
 
     'Zの最小値
 
-    'Diamaterの最大値
+    'Diameterの最大値
 
     '杭名の最大文字数
 
@@ -208,7 +208,7 @@ Partial Public Class frm_main
             ' Any error here is swallowed and the ribbon labels keep their previous text.
             Try
                 '杭の計画本数
-                Dim intCalnedPileCount As Integer = m_YF_Model.杭.Count
+                Dim intPlannedPileCount As Integer = m_YF_Model.杭.Count
 
                 '杭の施工数
                 Dim intSekoPileCount As Integer = m_YF_Model.杭.Where(Function(pile) Get施工済み(pile)).Count
@@ -218,7 +218,7 @@ Partial Public Class frm_main
                     Where(Function(pile) Get施工済み(pile)).
                     SelectMany(Function(pile) pile.施工データ.Select(Function(result) result.日時))
 
-                RibbonLabel計画本数.Text = String.Format("計画本数：{0}", intCalnedPileCount.ToString)
+                RibbonLabel計画本数.Text = String.Format("計画本数：{0}", intPlannedPileCount.ToString)
                 RibbonLabel施工済み本数.Text = String.Format("施工済み本数：{0}", intSekoPileCount.ToString)
                 ' Min and Max compare the raw date strings, so the period is ordered by text, not
                 ' by parsed dates.
@@ -232,7 +232,7 @@ Partial Public Class frm_main
 
         '杭の径の最大値
 
-        m_MaxDiamater = m_YF_Model.杭.
+        m_MaxDiameter = m_YF_Model.杭.
             Select(Function(pile) Math.Max(pile.杭径, Get実績_杭径(pile)) / 1000).
             Append(1.0).Max
 
@@ -245,17 +245,17 @@ Partial Public Class frm_main
         Set_XY座標(False)
 
         ' E.g. a 30 by 20 extent with diameter 1.2 gives 30 + 1.8 = 31.8.
-        Me.m_HorVerPlaneMaxSize = Math.Max(Me.m_Max_X - Me.m_Min_X, Me.m_Max_Y - Me.m_Min_Y) + Me.m_MaxDiamater * 1.5
+        Me.m_HorVerPlaneMaxSize = Math.Max(Me.m_Max_X - Me.m_Min_X, Me.m_Max_Y - Me.m_Min_Y) + Me.m_MaxDiameter * 1.5
         dblYList = Get_HeightList()
         ' The first height is taken as the lowest and the last as the highest; an empty list
         ' throws here.
         Me.m_Min_Z = Math.Floor(Val(dblYList.First))
         Me.m_Max_Z = Math.Ceiling(Val(dblYList.Last))
         '視点の目標までの距離
-        Me.m_EyeTargetDistance = Math.Pow(Math.Pow(Me.m_Max_X - Me.m_Min_X + Me.m_MaxDiamater * 1.5, 2) + Math.Pow(Me.m_Max_Y - Me.m_Min_Y + Me.m_MaxDiamater * 1.5, 2) + Math.Pow(2 * (Me.m_Max_Z - Me.m_Min_Z), 2), 1 / 2)
+        Me.m_EyeTargetDistance = Math.Pow(Math.Pow(Me.m_Max_X - Me.m_Min_X + Me.m_MaxDiameter * 1.5, 2) + Math.Pow(Me.m_Max_Y - Me.m_Min_Y + Me.m_MaxDiameter * 1.5, 2) + Math.Pow(2 * (Me.m_Max_Z - Me.m_Min_Z), 2), 1 / 2)
 
         'ホイール倍率の最大値
-        Dim intMaxWheelMagnification As Integer = CInt(Math.Max(3, Math.Floor(Math.Log(2.15 * m_HorVerPlaneMaxSize / m_MaxDiamater, 2) * 2 + 1)))
+        Dim intMaxWheelMagnification As Integer = CInt(Math.Max(3, Math.Floor(Math.Log(2.15 * m_HorVerPlaneMaxSize / m_MaxDiameter, 2) * 2 + 1)))
 
         nud_倍率.Maximum = intMaxWheelMagnification
         trk_倍率.Maximum = intMaxWheelMagnification * 100

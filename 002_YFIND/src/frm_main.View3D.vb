@@ -196,13 +196,12 @@ Partial Public Class frm_main
         ' right button held.
         If Not (btn_選択.Text = ro_text_杭絞込 AndAlso (m_Mousedown_Left OrElse m_Mousedown_Right)) _
            AndAlso Not (btn_選択.Text = ro_text_中止 AndAlso m_Mousedown_Right) Then Exit Sub
-        Dim Pressed_3 = True
         ' Select Case True picks the first case that matches. When both buttons are held the left
         ' button wins, and within it the first pressed toggle button is used.
-        Select Case Pressed_3
+        Select Case True
             Case m_Mousedown_Left
                 Select Case True
-                    Case Pressed_3 = RibbonToggleButtonフリー回転.Pressed
+                    Case RibbonToggleButtonフリー回転.Pressed
                         m_New_Point = New Vector2(Cursor.Position.X, Cursor.Position.Y)
                         ' 0.4 degrees per pixel, in radians: 10 px gives 4°, about 0.0698 rad.
                         m_RotateX += 0.4 * (m_New_Point.X - m_Old_Point.X) * Math.PI / 180
@@ -210,19 +209,19 @@ Partial Public Class frm_main
                         m_Old_Point = m_New_Point
                         m_Cmr.Update(Me)
                         glc_3D.Invalidate()
-                    Case Pressed_3 = RibbonToggleButton横方向に回転.Pressed
+                    Case RibbonToggleButton横方向に回転.Pressed
                         m_New_Point = New Vector2(Cursor.Position.X, Cursor.Position.Y)
                         m_RotateX += 0.4 * (m_New_Point.X - m_Old_Point.X) * Math.PI / 180
                         m_Old_Point = m_New_Point
                         m_Cmr.Update(Me)
                         glc_3D.Invalidate()
-                    Case Pressed_3 = RibbonToggleButton縦方向に回転.Pressed
+                    Case RibbonToggleButton縦方向に回転.Pressed
                         m_New_Point = New Vector2(Cursor.Position.X, Cursor.Position.Y)
                         m_RotateY -= 0.4 * (m_New_Point.Y - m_Old_Point.Y) * Math.PI / 180
                         m_Old_Point = m_New_Point
                         m_Cmr.Update(Me)
                         glc_3D.Invalidate()
-                    Case Pressed_3 = RibbonToggleButton上下左右に移動.Pressed
+                    Case RibbonToggleButton上下左右に移動.Pressed
                         m_New_Point = New Vector2(Cursor.Position.X, Cursor.Position.Y)
                         ' World units per pixel is the plane size over the control's shorter side,
                         ' so at the target the orthographic view follows the cursor. Plane 100,
@@ -357,7 +356,7 @@ Partial Public Class frm_main
         m_Cmr.Update(Me)
         glc_3D.Invalidate()
     End Sub
-    Private Sub nud_回転角_KeyPress(sender As Object, e As EventArgs) Handles nud_回転角.KeyUp
+    Private Sub nud_回転角_KeyUp(sender As Object, e As EventArgs) Handles nud_回転角.KeyUp
         tmr_Invalidate.Enabled = True
     End Sub
     Private Sub nud_回転角_MouseDown(sender As Object, e As EventArgs) Handles nud_回転角.MouseDown

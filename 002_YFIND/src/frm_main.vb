@@ -47,7 +47,7 @@ Partial Public Class frm_main
     ''' </summary>
     Private m_Max_Z As Double
     Private m_Min_Z As Double
-    Private m_MaxDiamater As Double
+    Private m_MaxDiameter As Double
     Private m_MaxPileTextLength As Integer
     Private m_HorVerPlaneMaxSize As Double '前面・側面ビューの最大サイズ(南北、東西の大きい方を設定)
     Public m_EyeTargetDistance As Double
