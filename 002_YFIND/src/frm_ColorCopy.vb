@@ -30,7 +30,7 @@ Public Class frm_ColorCopy
                     For Each dst In m_Tabs(index).Controls.OfType(Of usc_DisplaySettings)()
                         ' Row by row, for the rows both tables have.
                         For iRow As Integer = 0 To Math.Min(src.sht_設定.MaxRows, dst.sht_設定.MaxRows) - 1
-                            dst.sht_設定(0, iRow).BackColor = src.sht_設定(0, iRow).BackColor
+                            dst.sht_設定(sht_設定_Col.色, iRow).BackColor = src.sht_設定(sht_設定_Col.色, iRow).BackColor
                         Next
                     Next
                 Next

@@ -44,7 +44,7 @@ Public Class frm_DisplaySettings
             ' With no special state checked, the colour comes from column 0 of the selected row.
             ' If several tables have a selection, the last one wins.
             For Each usc In tbc_設定.SelectedTab.Controls.OfType(Of usc_DisplaySettings)().Where(Function(u) u.m_SelectRow >= 0)
-                pileColor = usc.sht_設定(0, usc.m_SelectRow).BackColor
+                pileColor = usc.sht_設定(sht_設定_Col.色, usc.m_SelectRow).BackColor
             Next
         End If
 
@@ -74,7 +74,7 @@ Check:
         Next
 
         For Each usc In tbc_設定.SelectedTab.Controls.OfType(Of usc_DisplaySettings)().Where(Function(u) u.m_SelectRow >= 0)
-            usc.sht_設定(0, usc.m_SelectRow).BackColor = pileColor
+            usc.sht_設定(sht_設定_Col.色, usc.m_SelectRow).BackColor = pileColor
         Next
     End Sub
 
@@ -249,7 +249,7 @@ Check:
                 Dim index As Integer = Array.IndexOf(f_main.ro_Items, usc.m_Item)
                 Dim dataList = New List(Of YFIND_Model.YFINDSettings.Data)
                 For iRow As Integer = 0 To usc.sht_設定.MaxRows - 1
-                    dataList.Add(New YFIND_Model.YFINDSettings.Data(usc.sht_設定(2, iRow).Value, usc.sht_設定(0, iRow).BackColor.ToArgb))
+                    dataList.Add(New YFIND_Model.YFINDSettings.Data(usc.sht_設定(sht_設定_Col.値, iRow).Value, usc.sht_設定(sht_設定_Col.色, iRow).BackColor.ToArgb))
                 Next
 
                 config.DataJaggedArray(index) = dataList.ToArray
@@ -299,7 +299,7 @@ Check:
                     For iRow As Integer = 0 To usc.sht_設定.MaxRows - 2
                         ' Thresholds must not decrease from row to row. Equal neighbours pass, so
                         ' 0, 10, 10, 20 is accepted and 0, 20, 10 is reported.
-                        If usc.sht_設定(2, iRow).Value <= usc.sht_設定(2, iRow + 1).Value Then
+                        If usc.sht_設定(sht_設定_Col.値, iRow).Value <= usc.sht_設定(sht_設定_Col.値, iRow + 1).Value Then
                         Else
                             ArrayErrList.Add(usc.m_Item.Split("(")(0))
                             ' Stops at the first bad row so each item appears once in the message.
@@ -401,7 +401,7 @@ Check:
         End If
 
         ' The minimum-flow button appears only on the tab of the first item.
-        btn_最小流量計算.Visible = (tbc_設定.SelectedTab IsNot Nothing AndAlso tbc_設定.SelectedTab.Text = f_main.ro_Items(0).Split("(")(0))
+        btn_最小流量計算.Visible = (tbc_設定.SelectedTab IsNot Nothing AndAlso tbc_設定.SelectedTab.Text = f_main.ro_Items(表示項目.流量).Split("(")(0))
 
     End Sub
 
@@ -461,7 +461,7 @@ Check:
             For Each usc In tbc_設定.SelectedTab.Controls.OfType(Of usc_DisplaySettings)()
                 ' The result replaces the first row's threshold. Val reads the leading number and
                 ' gives 0 for text without one.
-                usc.sht_設定(2, 0).Value = Val(frm_CF.txt_最小流量.Text)
+                usc.sht_設定(sht_設定_Col.値, 0).Value = Val(frm_CF.txt_最小流量.Text)
             Next
         End If
 
@@ -472,14 +472,14 @@ Check:
 
         If tbc_設定.SelectedTab IsNot Nothing Then
             For Each usc In tbc_設定.SelectedTab.Controls.OfType(Of usc_DisplaySettings)()
-                Dim MinRow As Decimal = usc.sht_設定(2, 0).Value
-                Dim MaxRow As Decimal = usc.sht_設定(2, usc.sht_設定.MaxRows - 1).Value
+                Dim MinRow As Decimal = usc.sht_設定(sht_設定_Col.値, 0).Value
+                Dim MaxRow As Decimal = usc.sht_設定(sht_設定_Col.値, usc.sht_設定.MaxRows - 1).Value
 
                 For iRow As Integer = 1 To usc.sht_設定.MaxRows - 2
                     ' Keeps the first and last thresholds and spaces the inner rows evenly, so
                     ' seven rows from 0 to 600 become 100 … 500. With fewer than three rows
                     ' nothing changes.
-                    usc.sht_設定(2, iRow).Value = CInt(MinRow + ((MaxRow - MinRow) * iRow / (usc.sht_設定.MaxRows - 1)))
+                    usc.sht_設定(sht_設定_Col.値, iRow).Value = CInt(MinRow + ((MaxRow - MinRow) * iRow / (usc.sht_設定.MaxRows - 1)))
                 Next
             Next
         End If

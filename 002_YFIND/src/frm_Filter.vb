@@ -32,10 +32,10 @@ Public Class frm_Filter
         For row As Integer = 0 To sheet.MaxRows - 1
             ' Only constructed piles have a check box in column 1. Column 4 shows the date as
             ' yyyy/MM/dd(ddd), so the part before "(" is the date.
-            If TypeOf sheet(1, row).Editor Is GrapeCity.Win.ElTabelleSheet.Editors.CheckBoxEditor Then
-                Dim text As String = sheet(4, row).Text.Split("("c)(0)
+            If TypeOf sheet(sht_杭一覧_Col.実績データ表示, row).Editor Is GrapeCity.Win.ElTabelleSheet.Editors.CheckBoxEditor Then
+                Dim text As String = sheet(sht_杭一覧_Col.日付, row).Text.Split("("c)(0)
                 Dim inRange As Boolean = IsDate(text) AndAlso CDate(text).Date >= dtp_開始日.Value.Date AndAlso CDate(text).Date <= dtp_終了日.Value.Date
-                sheet(1, row).Value = If(inRange, 1, 0)
+                sheet(sht_杭一覧_Col.実績データ表示, row).Value = If(inRange, 1, 0)
             End If
         Next
         sheet.Redraw = True

@@ -27,27 +27,27 @@ Public Class frm_Item
         Me.m_ItemList = New List(Of Item)
 
         '' 項目リスト
-        Me.m_ItemList.Add(New Item(chk_日付, 4))
+        Me.m_ItemList.Add(New Item(chk_日付, sht_杭一覧_Col.日付))
         ' Columns missing from this list, such as 0 to 3 and 5, are never shown or hidden by this
         ' dialog.
-        Me.m_ItemList.Add(New Item(chk_設計値_Xm, 6))
-        Me.m_ItemList.Add(New Item(chk_設計値_Ym, 7))
-        Me.m_ItemList.Add(New Item(chk_設計値_改良体天端深度Hm, 8))
-        Me.m_ItemList.Add(New Item(chk_設計値_深度m, 9))
-        Me.m_ItemList.Add(New Item(chk_施工実績_杭径mm, 10))
-        Me.m_ItemList.Add(New Item(chk_施工実績_Xm, 11))
-        Me.m_ItemList.Add(New Item(chk_施工実績_Ym, 12))
-        Me.m_ItemList.Add(New Item(chk_施工実績_改良体天端深度Hm, 13))
+        Me.m_ItemList.Add(New Item(chk_設計値_Xm, sht_杭一覧_Col.設計値_Xm))
+        Me.m_ItemList.Add(New Item(chk_設計値_Ym, sht_杭一覧_Col.設計値_Ym))
+        Me.m_ItemList.Add(New Item(chk_設計値_改良体天端深度Hm, sht_杭一覧_Col.設計値_改良体天端深度Hm))
+        Me.m_ItemList.Add(New Item(chk_設計値_深度m, sht_杭一覧_Col.設計値_深度m))
+        Me.m_ItemList.Add(New Item(chk_施工実績_杭径mm, sht_杭一覧_Col.施工実績_杭径mm))
+        Me.m_ItemList.Add(New Item(chk_施工実績_Xm, sht_杭一覧_Col.施工実績_Xm))
+        Me.m_ItemList.Add(New Item(chk_施工実績_Ym, sht_杭一覧_Col.施工実績_Ym))
+        Me.m_ItemList.Add(New Item(chk_施工実績_改良体天端深度Hm, sht_杭一覧_Col.施工実績_改良体天端深度Hm))
         ' The column number, not the position in this list, decides which sheet column a box
         ' controls; 深度 drives column 15 and 改良長 drives column 14.
-        Me.m_ItemList.Add(New Item(chk_施工実績_深度m, 15))
-        Me.m_ItemList.Add(New Item(chk_施工実績_改良長m, 14))
-        Me.m_ItemList.Add(New Item(chk_規格値_ΔXm, 16))
-        Me.m_ItemList.Add(New Item(chk_規格値_ΔYm, 17))
-        Me.m_ItemList.Add(New Item(chk_基準高_ΔHcm, 18))
-        Me.m_ItemList.Add(New Item(chk_設計深度_ΔLcm, 19))
-        Me.m_ItemList.Add(New Item(chk_合否判定, 20))
-        Me.m_ItemList.Add(New Item(chk_着底トルクkNm, 21))
+        Me.m_ItemList.Add(New Item(chk_施工実績_深度m, sht_杭一覧_Col.施工実績_深度m))
+        Me.m_ItemList.Add(New Item(chk_施工実績_改良長m, sht_杭一覧_Col.施工実績_改良長m))
+        Me.m_ItemList.Add(New Item(chk_規格値_ΔXm, sht_杭一覧_Col.規格値_ΔXm))
+        Me.m_ItemList.Add(New Item(chk_規格値_ΔYm, sht_杭一覧_Col.規格値_ΔYm))
+        Me.m_ItemList.Add(New Item(chk_基準高_ΔHcm, sht_杭一覧_Col.基準高_ΔHcm))
+        Me.m_ItemList.Add(New Item(chk_設計深度_ΔLcm, sht_杭一覧_Col.設計深度_ΔLcm))
+        Me.m_ItemList.Add(New Item(chk_合否判定, sht_杭一覧_Col.合否判定))
+        Me.m_ItemList.Add(New Item(chk_着底トルクkNm, sht_杭一覧_Col.着底トルクkNm))
     End Sub
 
     Private Sub frm_Item_Shown(sender As Object, e As EventArgs) Handles Me.Shown

@@ -56,16 +56,16 @@ Public Class frm_PileInfo
         sht_Pile.MaxRows = f_main.m_YF_Model.杭.Count
         For Each data As Object In f_main.m_YF_Model.杭.Select(Function(pile, Row) New With {pile, Row})
             With sht_Pile
-                .Item(0, data.Row).Text = frm_main.Get号棟(data.pile)
-                .Item(1, data.Row).Text = frm_main.Get杭番(data.pile)
-                .Item(2, data.Row).Text = frm_main.Get実績_改良長(data.pile)
+                .Item(sht_Pile_Col.号棟, data.Row).Text = frm_main.Get号棟(data.pile)
+                .Item(sht_Pile_Col.杭番, data.Row).Text = frm_main.Get杭番(data.pile)
+                .Item(sht_Pile_Col.実績改良長, data.Row).Text = frm_main.Get実績_改良長(data.pile)
                 Dim pileData(,) = f_main.m_PileDatas(data.Row)
-                ' Takes the last 50 columns of row 5, dropping negative indices when there are
+                ' Takes the last 50 columns of the 回転トルク row, dropping negative indices when there are
                 ' fewer than 50 columns.
-                Dim qry = (From idx In Enumerable.Range(pileData.GetLength(1) - 50, 50) Where idx >= 0 Select CType(Val(pileData(5, idx)), Decimal?))
+                Dim qry = (From idx In Enumerable.Range(pileData.GetLength(1) - 50, 50) Where idx >= 0 Select CType(Val(pileData(表示項目.回転トルク, idx)), Decimal?))
                 ' A recorded 着底トルク wins; otherwise the peak of those readings is shown, or nothing
                 ' when there are none.
-                .Item(3, data.Row).Value = If(data.pile.着底トルク, If(qry.Count <= 0, CType(Nothing, Decimal?), qry.Max))
+                .Item(sht_Pile_Col.着底トルク, data.Row).Value = If(data.pile.着底トルク, If(qry.Count <= 0, CType(Nothing, Decimal?), qry.Max))
             End With
         Next
         sht_Pile.Redraw = True
@@ -75,8 +75,8 @@ Public Class frm_PileInfo
     End Sub
     Private Sub DataConfirm(Row As Integer)
         sht_Pile.Enabled = False
-        Dim 号棟 As String = sht_Pile(0, Row).Text.Trim
-        Dim 杭番 As String = sht_Pile(1, Row).Text.Trim
+        Dim 号棟 As String = sht_Pile(sht_Pile_Col.号棟, Row).Text.Trim
+        Dim 杭番 As String = sht_Pile(sht_Pile_Col.杭番, Row).Text.Trim
         lbl_号棟杭番.Text = $"号棟：{号棟}　杭番：{杭番}"
         DataConfirm_PileInfo(Row)
         Me.LatestRow = Row
@@ -98,20 +98,20 @@ Public Class frm_PileInfo
         If Empty > 0 Then '空掘区間
             sht_Info.MaxRows += 1
             i = sht_Info.MaxRows - 1
-            sht_Info(0, i).Text = 0
-            sht_Info(1, i).Text = Empty
+            sht_Info(sht_Info_Col.開始深度, i).Text = 0
+            sht_Info(sht_Info_Col.終了深度, i).Text = Empty
             Dim empColor = Color.FromArgb(f_main.m_YF_Model.設定.EmpColor)
 
             For Each keyItem In keys
-                sht_Info.Merge(New Range(2 + keyItem.ColPlus, i, 4 + keyItem.ColPlus, i))
-                sht_Info(2 + keyItem.ColPlus, i).Text = "空掘"
-                With sht_Info(2 + keyItem.ColPlus, i).Font
-                    sht_Info(2 + keyItem.ColPlus, i).Font = New Font(.Name, .Size - 1)
+                sht_Info.Merge(New Range(sht_Info_Col.項目_値 + keyItem.ColPlus, i, sht_Info_Col.項目_RGB + keyItem.ColPlus, i))
+                sht_Info(sht_Info_Col.項目_値 + keyItem.ColPlus, i).Text = "空掘"
+                With sht_Info(sht_Info_Col.項目_値 + keyItem.ColPlus, i).Font
+                    sht_Info(sht_Info_Col.項目_値 + keyItem.ColPlus, i).Font = New Font(.Name, .Size - 1)
                 End With
-                sht_Info(2 + keyItem.ColPlus, i).AlignHorizontal = AlignHorizontal.Center
-                sht_Info(2 + keyItem.ColPlus, i).AlignVertical = AlignVertical.Center
-                sht_Info(4 + keyItem.ColPlus, i).Text = $"{empColor.R}, {empColor.G}, {empColor.B}"
-                sht_Info(5 + keyItem.ColPlus, i).BackColor = empColor
+                sht_Info(sht_Info_Col.項目_値 + keyItem.ColPlus, i).AlignHorizontal = AlignHorizontal.Center
+                sht_Info(sht_Info_Col.項目_値 + keyItem.ColPlus, i).AlignVertical = AlignVertical.Center
+                sht_Info(sht_Info_Col.項目_RGB + keyItem.ColPlus, i).Text = $"{empColor.R}, {empColor.G}, {empColor.B}"
+                sht_Info(sht_Info_Col.項目_色 + keyItem.ColPlus, i).BackColor = empColor
             Next
         End If
 
@@ -126,20 +126,20 @@ Public Class frm_PileInfo
             If Empty >= HMax OrElse HMin >= HMax Then Continue For
             sht_Info.MaxRows += 1
             i = sht_Info.MaxRows - 1
-            sht_Info(0, i).Text = HMin
-            sht_Info(1, i).Text = HMax
+            sht_Info(sht_Info_Col.開始深度, i).Text = HMin
+            sht_Info(sht_Info_Col.終了深度, i).Text = HMax
             For Each keyItem In keys
                 Dim DataVal As Decimal = CDec(Val(f_main.m_PileDatas(Row)(keyItem.Item, j)))
                 Dim datas = Set_Datas(keyItem.sht)
                 Dim reached = f_main.ReachedRate(DataVal, datas)
                 Dim cellColor = f_main.PaintColor(DataVal, datas)
 
-                sht_Info(2 + keyItem.ColPlus, i).Text = Decimal.Divide(Math.Round(DataVal * 100), 100)
+                sht_Info(sht_Info_Col.項目_値 + keyItem.ColPlus, i).Text = Decimal.Divide(Math.Round(DataVal * 100), 100)
                 ' The rate is a ratio shown as a percentage to two places; e.g. 0.87654 shows
                 ' 87.65.
-                sht_Info(3 + keyItem.ColPlus, i).Text = Decimal.Divide(Math.Round(reached * 10000), 100)
-                sht_Info(4 + keyItem.ColPlus, i).Text = $"{cellColor.R}, {cellColor.G}, {cellColor.B}"
-                sht_Info(5 + keyItem.ColPlus, i).BackColor = cellColor
+                sht_Info(sht_Info_Col.項目_達成率 + keyItem.ColPlus, i).Text = Decimal.Divide(Math.Round(reached * 10000), 100)
+                sht_Info(sht_Info_Col.項目_RGB + keyItem.ColPlus, i).Text = $"{cellColor.R}, {cellColor.G}, {cellColor.B}"
+                sht_Info(sht_Info_Col.項目_色 + keyItem.ColPlus, i).BackColor = cellColor
             Next
         Next
         SetWidth(sht_Info)
@@ -172,7 +172,7 @@ Public Class frm_PileInfo
         ' Details load only when leaving a cell in column 4.
         If e.Name = CellNotifyEvents.LeaveCell Then
             Select Case e.Position.Column
-                Case 4
+                Case sht_Pile_Col.確認
                     Me.DataConfirm(e.Position.Row)
             End Select
         End If

@@ -251,10 +251,10 @@ Partial Public Class frm_main
     Private Sub sht_杭一覧_ValueChanged(sender As Object, e As ValueChangedEventArgs) Handles sht_杭一覧.ValueChanged
         Dim pos As Position = e.Position
 
-        If pos.Column = 0 Then
+        If pos.Column = sht_杭一覧_Col.表示 Then
             ' A check in column 0 equal to 1 shows cells 1 to 21 of the row in white, and any
             ' other value greys them out.
-            sht_杭一覧.CellRange = New Range(1, pos.Row, 21, pos.Row)
+            sht_杭一覧.CellRange = New Range(sht_杭一覧_Col.実績データ表示, pos.Row, sht_杭一覧_Col.着底トルクkNm, pos.Row)
             sht_杭一覧.CellBackColor = If(sht_杭一覧(pos.Column, pos.Row).Value = 1, Color.White, Color.DarkGray)
         End If
     End Sub
@@ -305,7 +305,7 @@ Partial Public Class frm_main
         ' The thresholds in column 2 of sht_項目1 must not decrease from one row to the next. Only
         ' the first violation is needed, because the error names the item, not the row.
         For r As Integer = 0 To sht_項目1.MaxRows - 2
-            If sht_項目1.Item(2, r).Value > sht_項目1.Item(2, r + 1).Value Then
+            If sht_項目1.Item(sht_項目1_Col.値, r).Value > sht_項目1.Item(sht_項目1_Col.値, r + 1).Value Then
                 ' The item name shown in the error is the combo text before the first "(".
                 Errors.Add(cbo_項目1.Text.Split("("c)(0))
                 Exit For
@@ -363,8 +363,8 @@ Partial Public Class frm_main
                 ButtonPress(RibbonToggleButton上下左右に移動)
                 btn_選択.Text = ro_text_中止
                 ' 杭番、計画長、実長が消える
-                sht_杭一覧(0, 0).Value = 0
-                Set杭一覧_表示(0)
+                sht_杭一覧(sht_杭一覧_Col.表示, 0).Value = 0
+                Set杭一覧_表示(sht_杭一覧_Col.表示)
 
                 'その他のタブを全部閉じる
                 For Each tab As Control In {tab_杭一覧, tab_項目}
@@ -412,15 +412,15 @@ Partial Public Class frm_main
 
         If e.Name = CellNotifyEvents.ClickForButton Then
             Select Case pos.Column
-                Case 3
+                Case sht_項目1_Col.減少
                     ' Buttons in columns 3 and 4 step the column 2 value by 10, clamped to the
                     ' range 0 to 9999.
-                    sht_項目1(2, pos.Row).Value = Math.Max(sht_項目1(2, pos.Row).Value - 10, 0)
-                Case 4
-                    sht_項目1(2, pos.Row).Value = Math.Min(sht_項目1(2, pos.Row).Value + 10, 9999)
+                    sht_項目1(sht_項目1_Col.値, pos.Row).Value = Math.Max(sht_項目1(sht_項目1_Col.値, pos.Row).Value - 10, 0)
+                Case sht_項目1_Col.増加
+                    sht_項目1(sht_項目1_Col.値, pos.Row).Value = Math.Min(sht_項目1(sht_項目1_Col.値, pos.Row).Value + 10, 9999)
             End Select
         ElseIf e.Name = CellNotifyEvents.LeaveCell Then
-            If pos.Column = 2 Then
+            If pos.Column = sht_項目1_Col.値 Then
                 If pos.Row >= 0 Then
                     sht_項目1(pos.Column, pos.Row).Value = sht_項目1.ActiveCell.Value
                 End If
@@ -437,7 +437,7 @@ Partial Public Class frm_main
         If m_e_ylink IsNot Nothing Then
             If m_e_ylink.YLINKMode Then
                 Dim pos As Position = sht_項目1.ActivePosition
-                If pos.Column = 2 Then
+                If pos.Column = sht_項目1_Col.値 Then
 
                     Dim x As Integer = 0
                     ' The widths are summed through the active column inclusive, so the keyboard

@@ -305,11 +305,11 @@ Partial Public Class frm_main
 			Dim Rows As List(Of Integer) = Enumerable.Range(0, piles.Count).ToList()
 			' Column 0 equal to 1 marks a row as displayed. Column 1 is read as a checkbox only
 			' when its editor is a CheckBoxEditor.
-			Dim 対象_実績表示 As List(Of Boolean) = Rows.Select(Function(Row) CBool(sht_杭一覧.Item(0, Row).Value = 1)).ToList()
-			Dim 対象_チェック As List(Of Boolean) = Rows.Select(Function(Row) TypeOf sht_杭一覧.Item(1, Row).Editor Is CheckBoxEditor).ToList()
+			Dim 対象_実績表示 As List(Of Boolean) = Rows.Select(Function(Row) CBool(sht_杭一覧.Item(sht_杭一覧_Col.表示, Row).Value = 1)).ToList()
+			Dim 対象_チェック As List(Of Boolean) = Rows.Select(Function(Row) TypeOf sht_杭一覧.Item(sht_杭一覧_Col.実績データ表示, Row).Editor Is CheckBoxEditor).ToList()
 			' Only piles shown in 計画と実績 or 実績のみ count. In the plan-only modes, no pile passes this
 			' filter.
-			Dim 対象_表示 As List(Of Boolean) = Rows.Select(Function(Row) CBool(If(対象_チェック(Row), sht_杭一覧.Item(1, Row).Value = 1, 対象_実績表示(Row)) AndAlso (is計画と実績 OrElse is実績のみ AndAlso 対象_実績表示(Row)))).ToList()
+			Dim 対象_表示 As List(Of Boolean) = Rows.Select(Function(Row) CBool(If(対象_チェック(Row), sht_杭一覧.Item(sht_杭一覧_Col.実績データ表示, Row).Value = 1, 対象_実績表示(Row)) AndAlso (is計画と実績 OrElse is実績のみ AndAlso 対象_実績表示(Row)))).ToList()
 			piles = piles.Where(Function(pile, row) 対象_表示(row)).ToList()
 		End If
 
@@ -353,9 +353,9 @@ Partial Public Class frm_main
 
 		For Row As Integer = 0 To m_YF_Model.杭.Count - 1
 			' Rows with column 0 not equal to 1 are drawn in no mode.
-			If sht_杭一覧.Item(0, Row).Value <> 1 Then Continue For
-			Dim RowのCheckBox As Boolean = TypeOf sht_杭一覧.Item(1, Row).Editor Is CheckBoxEditor
-			Dim RowのCheckBoxChecked As Boolean = RowのCheckBox AndAlso sht_杭一覧.Item(1, Row).Value = 1
+			If sht_杭一覧.Item(sht_杭一覧_Col.表示, Row).Value <> 1 Then Continue For
+			Dim RowのCheckBox As Boolean = TypeOf sht_杭一覧.Item(sht_杭一覧_Col.実績データ表示, Row).Editor Is CheckBoxEditor
+			Dim RowのCheckBoxChecked As Boolean = RowのCheckBox AndAlso sht_杭一覧.Item(sht_杭一覧_Col.実績データ表示, Row).Value = 1
 			If is計画のみ2D Then
 				DisplayListIndexes.Add(計画_上面(Row))
 			ElseIf is計画のみ3D Then

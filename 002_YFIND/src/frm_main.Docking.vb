@@ -141,12 +141,12 @@ Partial Public Class frm_main
         ' string.
         Dim values(m_YF_Model.杭.Count - 1)() As Object
         For row = 0 To m_YF_Model.杭.Count - 1
-            Dim isCheckBox As Boolean = TypeOf sht_杭一覧(1, row).Editor Is GrapeCity.Win.ElTabelleSheet.Editors.CheckBoxEditor
+            Dim isCheckBox As Boolean = TypeOf sht_杭一覧(sht_杭一覧_Col.実績データ表示, row).Editor Is GrapeCity.Win.ElTabelleSheet.Editors.CheckBoxEditor
             values(row) = New Object() {1, If(isCheckBox, CObj(1), "")}
         Next
         ' This covers columns 0 to 1 and rows 0 to pile count - 1, which matches the shape of
         ' values.
-        sht_杭一覧.CellRange = New GrapeCity.Win.ElTabelleSheet.Range(0, 0, 1, m_YF_Model.杭.Count - 1)
+        sht_杭一覧.CellRange = New GrapeCity.Win.ElTabelleSheet.Range(sht_杭一覧_Col.表示, 0, sht_杭一覧_Col.実績データ表示, m_YF_Model.杭.Count - 1)
         sht_杭一覧.ValueBlock = values
         sht_杭一覧.Redraw = True
         MakeLists()

@@ -291,14 +291,14 @@ Partial Public Class frm_main
         ' The disc is offset 11 units along the view direction from the origin, away from the eye.
         GL.Vertex3(a * 11)
         For i = 0 To ro_TotalVertex_Polygon
-            GL.Vertex3(b * (Cos(2 * PI * i / 32) * 10) + up * (Sin(2 * PI * i / 32) * 10) + a * 11)
+            GL.Vertex3(b * (Cos(2 * PI * i / ro_TotalVertex_Polygon) * 10) + up * (Sin(2 * PI * i / ro_TotalVertex_Polygon) * 10) + a * 11)
         Next
         GL.End()
 
         GL.Color3(Color.Black)
         GL.Begin(PrimitiveType.LineLoop)
-        For i = 0 To 31
-            GL.Vertex3(b * (Cos(2 * PI * i / 32) * 10) + up * (Sin(2 * PI * i / 32) * 10))
+        For i = 0 To ro_TotalVertex_Polygon - 1
+            GL.Vertex3(b * (Cos(2 * PI * i / ro_TotalVertex_Polygon) * 10) + up * (Sin(2 * PI * i / ro_TotalVertex_Polygon) * 10))
         Next
         GL.End()
 

@@ -274,88 +274,88 @@ Partial Public Class frm_main
 
 
             '0列目(チェックボックス)
-            Me.sht_杭一覧.Item(0, item.Row).Value = 0
+            Me.sht_杭一覧.Item(sht_杭一覧_Col.表示, item.Row).Value = 0
             ' Writing 0 first guarantees the cell changes to 1 even when it already held 1.
-            Me.sht_杭一覧.Item(0, item.Row).Value = 1
+            Me.sht_杭一覧.Item(sht_杭一覧_Col.表示, item.Row).Value = 1
 
             '1列目(チェックボックス)
             If 施工済み Then
-                Me.sht_杭一覧.Item(1, item.Row).Value = 0
-                Me.sht_杭一覧.Item(1, item.Row).Value = 1
+                Me.sht_杭一覧.Item(sht_杭一覧_Col.実績データ表示, item.Row).Value = 0
+                Me.sht_杭一覧.Item(sht_杭一覧_Col.実績データ表示, item.Row).Value = 1
             Else
                 ' Unfinished piles get a locked blank text cell instead of a checkbox.
-                Me.sht_杭一覧.Item(1, item.Row).Editor = New GrapeCity.Win.ElTabelleSheet.Editors.TextEditor()
-                Me.sht_杭一覧.Item(1, item.Row).Text = ""
-                Me.sht_杭一覧.Item(1, item.Row).Lock = True
+                Me.sht_杭一覧.Item(sht_杭一覧_Col.実績データ表示, item.Row).Editor = New GrapeCity.Win.ElTabelleSheet.Editors.TextEditor()
+                Me.sht_杭一覧.Item(sht_杭一覧_Col.実績データ表示, item.Row).Text = ""
+                Me.sht_杭一覧.Item(sht_杭一覧_Col.実績データ表示, item.Row).Lock = True
             End If
 
             '2列目(番号)
-            Me.sht_杭一覧.Item(2, item.Row).Text = Get号棟(item.pile)
+            Me.sht_杭一覧.Item(sht_杭一覧_Col.改良体番号_区分, item.Row).Text = Get号棟(item.pile)
 
 
             '3列目(杭名)
-            Me.sht_杭一覧.Item(3, item.Row).Text = Get杭番(item.pile)
+            Me.sht_杭一覧.Item(sht_杭一覧_Col.改良体番号_杭番, item.Row).Text = Get杭番(item.pile)
 
             '4列目(施工日時)
             If 施工済み Then
                 Dim dt As Date
                 ' The earliest record string is shown; an unparsable one leaves the cell blank.
                 If DateTime.TryParse(item.pile.施工データ.Select(Function(x) x.日時).Min, dt) Then
-                    Me.sht_杭一覧.Item(4, item.Row).Text = dt.ToString("yyyy/MM/dd(ddd)")
+                    Me.sht_杭一覧.Item(sht_杭一覧_Col.日付, item.Row).Text = dt.ToString("yyyy/MM/dd(ddd)")
                 End If
             End If
 
 
             '5列目(施工済み)
-            Me.sht_杭一覧.Item(5, item.Row).Value = If(施工済み, 1, 0)
+            Me.sht_杭一覧.Item(sht_杭一覧_Col.施工済, item.Row).Value = If(施工済み, 1, 0)
 
             '6列目(誘導目標)
-            Me.sht_杭一覧.Item(6, item.Row).Value = Save_Pile.誘導目標X
+            Me.sht_杭一覧.Item(sht_杭一覧_Col.設計値_Xm, item.Row).Value = Save_Pile.誘導目標X
 
 
             '7列目(誘導目標)
-            Me.sht_杭一覧.Item(7, item.Row).Value = Save_Pile.誘導目標Y
+            Me.sht_杭一覧.Item(sht_杭一覧_Col.設計値_Ym, item.Row).Value = Save_Pile.誘導目標Y
 
             '8列目(空掘長(計画))
-            Me.sht_杭一覧.Item(8, item.Row).Value = item.pile.空堀長
+            Me.sht_杭一覧.Item(sht_杭一覧_Col.設計値_改良体天端深度Hm, item.Row).Value = item.pile.空堀長
 
             '9列目(最終深度(計画))
-            Me.sht_杭一覧.Item(9, item.Row).Value = item.pile.空堀長 + item.pile.改良長
+            Me.sht_杭一覧.Item(sht_杭一覧_Col.設計値_深度m, item.Row).Value = item.pile.空堀長 + item.pile.改良長
 
             '10列目(杭径(実績))
-            Set杭一覧_項目(10, item.Row, item.pile.実績_杭径)
+            Set杭一覧_項目(sht_杭一覧_Col.施工実績_杭径mm, item.Row, item.pile.実績_杭径)
 
             '11列目(誘導地点X(実績))
-            Set杭一覧_項目(11, item.Row, Save_Pile.誘導実績X)
+            Set杭一覧_項目(sht_杭一覧_Col.施工実績_Xm, item.Row, Save_Pile.誘導実績X)
             ''12列目(誘導地点Y(実績))
-            Set杭一覧_項目(12, item.Row, Save_Pile.誘導実績Y)
+            Set杭一覧_項目(sht_杭一覧_Col.施工実績_Ym, item.Row, Save_Pile.誘導実績Y)
             ''13列目(空掘長(実績))
-            Set杭一覧_項目(13, item.Row, item.pile.実績_空堀長)
+            Set杭一覧_項目(sht_杭一覧_Col.施工実績_改良体天端深度Hm, item.Row, item.pile.実績_空堀長)
             ''14列目(改良長(実績))
-            Set杭一覧_項目(14, item.Row, item.pile.実績_改良長)
+            Set杭一覧_項目(sht_杭一覧_Col.施工実績_改良長m, item.Row, item.pile.実績_改良長)
             ''15列目(施工深度(実績))
-            Set杭一覧_項目(15, item.Row, 実績_深度)
+            Set杭一覧_項目(sht_杭一覧_Col.施工実績_深度m, item.Row, 実績_深度)
 
             ''施工実績 - 誘導目標XY
-            Set杭一覧_項目(16, item.Row, Save_Pile.誘導目標X, Save_Pile.誘導実績X, 1000, True)
+            Set杭一覧_項目(sht_杭一覧_Col.規格値_ΔXm, item.Row, Save_Pile.誘導目標X, Save_Pile.誘導実績X, 1000, True)
             ' Absolute offset between actual and target, scaled by 1000; e.g. 1.000 and 1.012 give
             ' 12.
-            Set杭一覧_項目(17, item.Row, Save_Pile.誘導目標Y, Save_Pile.誘導実績Y, 1000, True)
+            Set杭一覧_項目(sht_杭一覧_Col.規格値_ΔYm, item.Row, Save_Pile.誘導目標Y, Save_Pile.誘導実績Y, 1000, True)
             ''18列目(空堀長(実績-計画))
-            Set杭一覧_項目(18, item.Row, item.pile.空堀長, item.pile.実績_空堀長, 100, False)
+            Set杭一覧_項目(sht_杭一覧_Col.基準高_ΔHcm, item.Row, item.pile.空堀長, item.pile.実績_空堀長, 100, False)
 
             ''19列目(最終深度(実績-計画))
-            Set杭一覧_項目(19, item.Row, item.pile.空堀長, item.pile.改良長, 実績_深度, 100)
+            Set杭一覧_項目(sht_杭一覧_Col.設計深度_ΔLcm, item.Row, item.pile.空堀長, item.pile.改良長, 実績_深度, 100)
 
             ''20列目(合否判定)
-            Set杭一覧_項目(20, item.Row, item.pile.合否判定_総合.ToString.Replace("不合格", "×").Replace("合格", "○"))
+            Set杭一覧_項目(sht_杭一覧_Col.合否判定, item.Row, item.pile.合否判定_総合.ToString.Replace("不合格", "×").Replace("合格", "○"))
 
             Dim ExecDatas As String(,) = m_PileDatas(item.Row)
 
 
             '21列目(着底トルク)
             Dim 着底トルク As IEnumerable(Of Decimal?) = Enumerable.Range(ExecDatas.GetLength(1) - 50, 50).Where(Function(idx) idx >= 0).Select(Function(idx) GetTorque(ExecDatas, idx))
-            Set杭一覧_項目(21, item.Row, If(item.pile.着底トルク, If(着底トルク.Count > 0, 着底トルク.Max, Nothing)))
+            Set杭一覧_項目(sht_杭一覧_Col.着底トルクkNm, item.Row, If(item.pile.着底トルク, If(着底トルク.Count > 0, 着底トルク.Max, Nothing)))
         Next
 
         Dim intFixedColsWidthAll As Integer = 0
@@ -363,7 +363,7 @@ Partial Public Class frm_main
         ' growth.
         intFixedColsWidthAll = intFixedColsWidthAll - Enumerable.Range(0, Me.sht_杭一覧.MaxColumns).Where(Function(Col) Not Me.sht_杭一覧.Columns(Col).Hidden).Sum(Function(Col) Me.sht_杭一覧.Columns(Col).Width)
 
-        For intCol As Integer = 2 To 21
+        For intCol As Integer = sht_杭一覧_Col.改良体番号_区分 To sht_杭一覧_Col.着底トルクkNm
 
             '列の広さを自動で最適化
             '切り詰めが発生しない幅
@@ -380,7 +380,7 @@ Partial Public Class frm_main
             Me.sht_杭一覧.Protect = True
 
             'チェックボックス以外を編集無効にする
-            Me.sht_杭一覧.CellRange = New GrapeCity.Win.ElTabelleSheet.Range(2, 0, 21, Me.sht_杭一覧.MaxRows - 1)
+            Me.sht_杭一覧.CellRange = New GrapeCity.Win.ElTabelleSheet.Range(sht_杭一覧_Col.改良体番号_区分, 0, sht_杭一覧_Col.着底トルクkNm, Me.sht_杭一覧.MaxRows - 1)
             Me.sht_杭一覧.CellLock = True
         End If
 

@@ -328,7 +328,7 @@ Partial Public Class frm_main
             GL.Color3(Color.Silver)
 
             GL.Begin(PrimitiveType.Lines)
-            For Each tpl In Enumerable.Range(0, 4).Select(Function(vertex) 2 * Math.PI * vertex / 4).Select(Function(rad) New With {.Cos = Math.Cos(rad), .Sin = Math.Sin(rad)})
+            For Each tpl In Enumerable.Range(0, ro_TotalVertex_Line).Select(Function(vertex) 2 * Math.PI * vertex / ro_TotalVertex_Line).Select(Function(rad) New With {.Cos = Math.Cos(rad), .Sin = Math.Sin(rad)})
                 For Each z In {zTop, zBottom}
                     GL.Vertex3(New Vector3(x + r * tpl.Cos, y + r * tpl.Sin, z))
                 Next

@@ -173,8 +173,8 @@ Partial Public Class frm_main
         sht_項目1.MaxRows = ds.Count
         Set_項目名()
         For i As Integer = 0 To ds.Count - 1
-            sht_項目1(0, i).BackColor = Color.FromArgb(ds(i).PileColor)
-            sht_項目1(2, i).Value = ds(i).ItemValue
+            sht_項目1(sht_項目1_Col.色, i).BackColor = Color.FromArgb(ds(i).PileColor)
+            sht_項目1(sht_項目1_Col.値, i).Value = ds(i).ItemValue
         Next
         sht_項目1.Redraw = True
     End Sub
@@ -182,7 +182,7 @@ Partial Public Class frm_main
     ''' <summary>下限値、中間値(下から数える)、上限値</summary>
     Private Sub Set_項目名()
         For i As Integer = 0 To sht_項目1.MaxRows - 1
-            sht_項目1(1, i).Text = If(i = 0, "下限値", If(i = sht_項目1.MaxRows - 1, "上限値", $"中間値{sht_項目1.MaxRows - 1 - i}"))
+            sht_項目1(sht_項目1_Col.項目, i).Text = If(i = 0, "下限値", If(i = sht_項目1.MaxRows - 1, "上限値", $"中間値{sht_項目1.MaxRows - 1 - i}"))
         Next
     End Sub
 
@@ -198,10 +198,10 @@ Partial Public Class frm_main
 
     ''' <summary>中間値を下限値と上限値の間に等間隔に設定</summary>
     Private Sub Set_中間値()
-        Dim MinValue As Decimal = sht_項目1(2, 0).Value
-        Dim MaxValue As Decimal = sht_項目1(2, sht_項目1.MaxRows - 1).Value
+        Dim MinValue As Decimal = sht_項目1(sht_項目1_Col.値, 0).Value
+        Dim MaxValue As Decimal = sht_項目1(sht_項目1_Col.値, sht_項目1.MaxRows - 1).Value
         For iRow As Integer = 1 To sht_項目1.MaxRows - 2
-            sht_項目1(2, iRow).Value = CInt(MinValue + (MaxValue - MinValue) * iRow / (sht_項目1.MaxRows - 1))
+            sht_項目1(sht_項目1_Col.値, iRow).Value = CInt(MinValue + (MaxValue - MinValue) * iRow / (sht_項目1.MaxRows - 1))
         Next
     End Sub
 

@@ -86,12 +86,12 @@ Partial Public Class frm_main
     Private Sub SettingFileOfData_Load()
         cbo_項目1.Items.Clear()
         cbo_項目2.Items.Clear()
-        cbo_項目1.Items.Add(ro_Items(0))
-        cbo_項目2.Items.Add(ro_Items(0))
-        cbo_項目1.Items.Add(ro_Items(1))
-        cbo_項目2.Items.Add(ro_Items(1))
-        cbo_項目1.Items.Add(ro_Items(5)) '計測深度
-        cbo_項目2.Items.Add(ro_Items(5)) '計測深度
+        cbo_項目1.Items.Add(ro_Items(表示項目.流量))
+        cbo_項目2.Items.Add(ro_Items(表示項目.流量))
+        cbo_項目1.Items.Add(ro_Items(表示項目.羽根切回数))
+        cbo_項目2.Items.Add(ro_Items(表示項目.羽根切回数))
+        cbo_項目1.Items.Add(ro_Items(表示項目.回転トルク))
+        cbo_項目2.Items.Add(ro_Items(表示項目.回転トルク))
 
         Try
 
@@ -241,11 +241,11 @@ Partial Public Class frm_main
             m_YF_Model.設定.PlaneColor3 = ro_PlaneColor3_Default.ToArgb
             m_YF_Model.設定.DepthColor = ro_DepthColor_Default.ToArgb
 
-            ' Index 5 is the measured-depth entry added to both combo boxes before the Try, so
-            ' both selections are in their lists.
-            m_YF_Model.設定.表示項目切替_色 = 5
+            ' 回転トルク was added to both combo boxes before the Try, so both selections are in
+            ' their lists.
+            m_YF_Model.設定.表示項目切替_色 = 表示項目.回転トルク
             cbo_項目1.SelectedItem = ro_Items(m_YF_Model.設定.表示項目切替_色)
-            m_YF_Model.設定.表示項目切替_縞 = 5
+            m_YF_Model.設定.表示項目切替_縞 = 表示項目.回転トルク
             cbo_項目2.SelectedItem = ro_Items(m_YF_Model.設定.表示項目切替_縞)
 
         End Try
@@ -345,7 +345,7 @@ Partial Public Class frm_main
             ' Row i of column 2 in sht_項目1 holds the value for threshold i. The sheet needs at
             ' least as many rows as there are colours.
             For i As Integer = 0 To colorItems.Count - 1
-                colorItems(i).ItemValue = sht_項目1(2, i).Value
+                colorItems(i).ItemValue = sht_項目1(sht_項目1_Col.値, i).Value
             Next
             If .chk_縞非表示 = False Then
                 .表示項目切替_縞 = Array.IndexOf(ro_Items, cbo_項目2.SelectedItem)
@@ -390,7 +390,7 @@ Partial Public Class frm_main
 
     Private Sub CivilMode()
         ' After the first call no 号棟 text is left, so a second call changes nothing.
-        sht_杭一覧.ColumnHeaders(2).Caption = sht_杭一覧.ColumnHeaders(2).Caption.Replace("号棟", "区分")
+        sht_杭一覧.ColumnHeaders(sht_杭一覧_Col.改良体番号_区分).Caption = sht_杭一覧.ColumnHeaders(sht_杭一覧_Col.改良体番号_区分).Caption.Replace("号棟", "区分")
         RibbonCheckBox区分を表示.Text = RibbonCheckBox区分を表示.Text.Replace("号棟", "区分")
         f_Colors.rdo_NumberColor.Text = f_Colors.rdo_NumberColor.Text.Replace("号棟", "区分")
     End Sub
@@ -443,7 +443,7 @@ Partial Public Class frm_main
                 ' Redraw stays off during the row loop so the sheet repaints once.
                 sht_杭一覧.Redraw = False
                 For i As Integer = 0 To sht_杭一覧.MaxRows - 1
-                    sht_杭一覧(0, i).Value = m_BackUp_Values(i)
+                    sht_杭一覧(sht_杭一覧_Col.表示, i).Value = m_BackUp_Values(i)
                 Next
                 sht_杭一覧.Redraw = True
             End If
@@ -463,12 +463,12 @@ Partial Public Class frm_main
             RibbonToggleButton縦方向に回転.Enabled = Enabled
             m_BackUp_上下左右に移動 = RibbonToggleButton上下左右に移動.Pressed
             m_BackUp_選択_Image = btn_選択.Image
-            btn_選択.Image = imgList_選択.Images(4)
+            btn_選択.Image = imgList_選択.Images(選択_Index.中止)
             ' The backup is sized from MaxRows at this point. The row count must not change before
             ' the restore.
             ReDim m_BackUp_Values(sht_杭一覧.MaxRows - 1)
             For i As Integer = 0 To sht_杭一覧.MaxRows - 1
-                m_BackUp_Values(i) = sht_杭一覧(0, i).Value
+                m_BackUp_Values(i) = sht_杭一覧(sht_杭一覧_Col.表示, i).Value
             Next
             ' The fixed view uses scale 3, no move, and RotateY of -π/2.
             nud_倍率.Value = 3

@@ -121,8 +121,8 @@ Partial Public Class frm_main
             Dim values(m_YF_Model.杭.Count - 1)() As Object
             For i = 0 To m_YF_Model.杭.Count - 1
                 ' A row counts as having results only when column 1 holds a checkbox editor.
-                Dim range_絞込 As Boolean = TypeOf sht_杭一覧(1, i).Editor Is GrapeCity.Win.ElTabelleSheet.Editors.CheckBoxEditor
-                Dim checked As Boolean = range_絞込 AndAlso sht_杭一覧(1, i).Value = 1
+                Dim range_絞込 As Boolean = TypeOf sht_杭一覧(sht_杭一覧_Col.実績データ表示, i).Editor Is GrapeCity.Win.ElTabelleSheet.Editors.CheckBoxEditor
+                Dim checked As Boolean = range_絞込 AndAlso sht_杭一覧(sht_杭一覧_Col.実績データ表示, i).Value = 1
                 ' Plan+results mode uses measured positions only for checked rows. Results-only
                 ' mode uses them for every row that has a checkbox.
                 Dim 実績_task As Boolean = (range_計画実績 AndAlso checked) OrElse (range_実績 AndAlso range_絞込)
@@ -154,7 +154,7 @@ Partial Public Class frm_main
             If values.Any(Function(p) p.Any(Function(c) c = 1)) Then
                 btn_選択.Text = ro_text_杭絞込
                 ' Column 0 across all rows. It takes one single-element row per pile.
-                sht_杭一覧.CellRange = New GrapeCity.Win.ElTabelleSheet.Range(0, 0, 0, m_YF_Model.杭.Count - 1)
+                sht_杭一覧.CellRange = New GrapeCity.Win.ElTabelleSheet.Range(sht_杭一覧_Col.表示, 0, sht_杭一覧_Col.表示, m_YF_Model.杭.Count - 1)
                 sht_杭一覧.ValueBlock = values
                 SetEnabled_SelectionMode(True, False)
             Else
@@ -470,9 +470,9 @@ Partial Public Class frm_main
         RibbonCheckBox合否表示.Visible = If(range_計画実績, True, range_実績)
         RibbonCheckBox計画深度部表示.Visible = If(range_計画実績, True, range_実績)
         sht_杭一覧.Redraw = False
-        sht_杭一覧.Columns(1).Hidden = Not range_計画実績
-        ' Image 4 is used when no display target matches.
-        btn_選択.Image = imgList_選択.Images(If(range_計画のみ2D, 0, If(range_計画のみ3D, 1, If(range_計画実績, 2, If(range_実績, 3, 4)))))
+        sht_杭一覧.Columns(sht_杭一覧_Col.実績データ表示).Hidden = Not range_計画実績
+        ' The 中止 image is used when no display target matches.
+        btn_選択.Image = imgList_選択.Images(If(range_計画のみ2D, 選択_Index.計画のみ2D, If(range_計画のみ3D, 選択_Index.計画のみ3D, If(range_計画実績, 選択_Index.計画実績, If(range_実績, 選択_Index.実績のみ, 選択_Index.中止)))))
         btn_絞込.Visible = range_計画実績
         sht_杭一覧.Redraw = True
     End Sub

@@ -57,8 +57,8 @@ Public Class usc_DisplaySettings
         End If
         For cnt = 0 To ds.Count - 1
             ' Column 0 shows the row's colour as its back colour, and column 2 holds its value.
-            Me.sht_設定(0, cnt).BackColor = Color.FromArgb(ds(cnt).PileColor)
-            Me.sht_設定(2, cnt).Value = ds(cnt).ItemValue
+            Me.sht_設定(sht_設定_Col.色, cnt).BackColor = Color.FromArgb(ds(cnt).PileColor)
+            Me.sht_設定(sht_設定_Col.値, cnt).Value = ds(cnt).ItemValue
         Next
 
         '初期選択
@@ -76,16 +76,16 @@ Public Class usc_DisplaySettings
         ' counting up from the bottom. A single row gets only the lower-limit label.
         For i As Integer = 0 To Me.sht_設定.MaxRows - 1
             If i = 0 Then
-                Me.sht_設定(1, i).Text = "○下限値"
-                Me.sht_設定(6, i).Editor = ne '削除不可
+                Me.sht_設定(sht_設定_Col.項目, i).Text = "○下限値"
+                Me.sht_設定(sht_設定_Col.削除, i).Editor = ne '削除不可
                 ' Inserting at row 0 would push the lower-limit row down, so that row gets no add
                 ' button. The first and last rows get no delete button.
-                Me.sht_設定(5, i).Editor = ne '追加不可
+                Me.sht_設定(sht_設定_Col.挿入, i).Editor = ne '追加不可
             ElseIf i = Me.sht_設定.MaxRows - 1 Then
-                Me.sht_設定(1, i).Text = "○上限値"
-                Me.sht_設定(6, i).Editor = ne '削除不可
+                Me.sht_設定(sht_設定_Col.項目, i).Text = "○上限値"
+                Me.sht_設定(sht_設定_Col.削除, i).Editor = ne '削除不可
             Else
-                Me.sht_設定(1, i).Text = String.Format("○中間値{0}", Me.sht_設定.MaxRows - 1 - i)
+                Me.sht_設定(sht_設定_Col.項目, i).Text = String.Format("○中間値{0}", Me.sht_設定.MaxRows - 1 - i)
             End If
         Next
     End Sub
@@ -101,7 +101,7 @@ Public Class usc_DisplaySettings
             Dim FromText As String = If(cnt = SelectRow, "○", "●")
             Dim ToText As String = If(cnt = SelectRow, "●", "○")
 
-            Me.sht_設定(1, cnt).Text = Me.sht_設定(1, cnt).Text.Replace(FromText, ToText)
+            Me.sht_設定(sht_設定_Col.項目, cnt).Text = Me.sht_設定(sht_設定_Col.項目, cnt).Text.Replace(FromText, ToText)
         Next
         Me.Update_SelectRow(SelectRow)
 
@@ -124,7 +124,7 @@ Public Class usc_DisplaySettings
             Me.m_SelectRow = SelectRow
         Else
             For cnt As Integer = 0 To Me.sht_設定.MaxRows - 1
-                If Me.sht_設定(1, cnt).Text.Contains("●") Then
+                If Me.sht_設定(sht_設定_Col.項目, cnt).Text.Contains("●") Then
                     Me.m_SelectRow = cnt
                     Exit Sub
                 End If
@@ -136,7 +136,7 @@ Public Class usc_DisplaySettings
     Public Sub Reset_項目()
 
         For cnt As Integer = 0 To Me.sht_設定.MaxRows - 1
-            Me.sht_設定(1, cnt).Text = Me.sht_設定(1, cnt).Text.Replace("●", "○")
+            Me.sht_設定(sht_設定_Col.項目, cnt).Text = Me.sht_設定(sht_設定_Col.項目, cnt).Text.Replace("●", "○")
         Next
         Me.Update_SelectRow()
     End Sub
@@ -169,20 +169,20 @@ Public Class usc_DisplaySettings
     Private Sub sht_設定_CellNotify(ByVal sender As Object, ByVal e As GrapeCity.Win.ElTabelleSheet.CellNotifyEventArgs) Handles sht_設定.CellNotify
         Dim crd As GrapeCity.Win.ElTabelleSheet.Position = e.Position
         '編集変更時
-        If e.Name = 10 Then
+        If e.Name = GrapeCity.Win.ElTabelleSheet.CellNotifyEvents.ClickForButton Then
             Select Case crd.Column
-                Case 3
+                Case sht_設定_Col.減少
                     ' The buttons step column 2 by 10 and keep it within 0 to 9999: 5 becomes 0,
                     ' and 9995 becomes 9999.
-                    Me.sht_設定(2, crd.Row).Value = Math.Max(Me.sht_設定(2, crd.Row).Value - 10, 0)
-                Case 4
-                    Me.sht_設定(2, crd.Row).Value = Math.Min(Me.sht_設定(2, crd.Row).Value + 10, 9999)
-                Case 5
+                    Me.sht_設定(sht_設定_Col.値, crd.Row).Value = Math.Max(Me.sht_設定(sht_設定_Col.値, crd.Row).Value - 10, 0)
+                Case sht_設定_Col.増加
+                    Me.sht_設定(sht_設定_Col.値, crd.Row).Value = Math.Min(Me.sht_設定(sht_設定_Col.値, crd.Row).Value + 10, 9999)
+                Case sht_設定_Col.挿入
                     ' The new row goes above the clicked one. RowInserted has reset every marker,
                     ' so the rescan leaves m_SelectRow at -1.
                     sht_設定.InsertRow(crd.Row, False)
                     Me.Update_SelectRow()
-                Case 6
+                Case sht_設定_Col.削除
                     sht_設定.RemoveRow(crd.Row, False)
                     ' m_SelectRow still holds the index from before the removal, because
                     ' RowRemoved only relabels. If the removed row was selected, the selection
@@ -191,7 +191,7 @@ Public Class usc_DisplaySettings
                     Me.Update_SelectRow()
             End Select
         Else
-            If e.Name = 0 AndAlso crd.Column = 2 AndAlso New Integer() {0, Me.sht_設定.MaxRows - 1}.Contains(crd.Row) Then
+            If e.Name = GrapeCity.Win.ElTabelleSheet.CellNotifyEvents.LeaveCell AndAlso crd.Column = sht_設定_Col.値 AndAlso New Integer() {0, Me.sht_設定.MaxRows - 1}.Contains(crd.Row) Then
                 Me.sht_設定(crd.Column, crd.Row).Value = Me.sht_設定.ActiveCell.Value
             End If
         End If
@@ -204,7 +204,7 @@ Public Class usc_DisplaySettings
     ''' <remarks></remarks>
     Private Sub sht_設定_CellClick(ByVal sender As Object, ByVal e As GrapeCity.Win.ElTabelleSheet.ClickEventArgs) Handles sht_設定.CellClick
         Select Case e.Column
-            Case 0, 1
+            Case sht_設定_Col.色, sht_設定_Col.項目
                 Select_項目(e.Row)
         End Select
         ' Every click enters edit mode straight away.
@@ -220,7 +220,7 @@ Public Class usc_DisplaySettings
         If f_main.m_e_ylink IsNot Nothing Then '環境テスト用
             If f_main.m_e_ylink.YLINKMode = True Then
                 Dim crd As GrapeCity.Win.ElTabelleSheet.Position = Me.sht_設定.ActivePosition
-                If crd.Column = 2 Then
+                If crd.Column = sht_設定_Col.値 Then
                     Dim L As Integer = 0
                     Dim T As Integer = 0
                     ' L reaches the right edge of the edited cell and T its top, measured from the
