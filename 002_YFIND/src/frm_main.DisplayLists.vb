@@ -297,8 +297,6 @@ Partial Public Class frm_main
 	Private Sub Set_XY座標(Optional ByVal 更新 As Boolean = False)
 		Dim piles As List(Of YFIND_Model.Pile) = m_YF_Model.杭
 		If 更新 Then
-			Dim is計画のみ2D As Boolean = Me.RibbonComboBox表示対象.SelectedItem Is Me.RibbonButton表示対象_計画のみ2D
-			Dim is計画のみ3D As Boolean = Me.RibbonComboBox表示対象.SelectedItem Is Me.RibbonButton表示対象_計画のみ3D
 			Dim is計画と実績 As Boolean = Me.RibbonComboBox表示対象.SelectedItem Is Me.RibbonButton表示対象_計画実績
 			Dim is実績のみ As Boolean = Me.RibbonComboBox表示対象.SelectedItem Is Me.RibbonButton表示対象_実績のみ
 

@@ -99,7 +99,7 @@ Partial Public Class frm_main
         ' in its own dock before that window is hidden and disposed. On the main form, closing
         ' does nothing.
         e.Cancel = True
-        Dim formFloating = DirectCast(e.TabPage, Control).FindForm()
+        Dim formFloating = e.TabPage.FindForm()
         If formFloating IsNot Me Then
             If e.TabPage Is tpg_杭一覧 Then
                 doc_杭一覧.Controls.Add(tab_杭一覧)

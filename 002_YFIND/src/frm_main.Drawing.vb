@@ -20,10 +20,10 @@ Partial Public Class frm_main
         If RibbonCheckBox区分を表示.Checked OrElse RibbonCheckBox杭番を表示.Checked Then
             Dim bCategory = RibbonCheckBox区分を表示.Checked
             Dim bNumbering = RibbonCheckBox杭番を表示.Checked
-            Dim b計画のみ2D = CType(RibbonComboBox表示対象.SelectedItem, C1.Win.Ribbon.RibbonItem) Is RibbonButton表示対象_計画のみ2D
-            Dim b計画のみ3D = CType(RibbonComboBox表示対象.SelectedItem, C1.Win.Ribbon.RibbonItem) Is RibbonButton表示対象_計画のみ3D
-            Dim b計画実績 = CType(RibbonComboBox表示対象.SelectedItem, C1.Win.Ribbon.RibbonItem) Is RibbonButton表示対象_計画実績
-            Dim b実績のみ = CType(RibbonComboBox表示対象.SelectedItem, C1.Win.Ribbon.RibbonItem) Is RibbonButton表示対象_実績のみ
+            Dim b計画のみ2D = RibbonComboBox表示対象.SelectedItem Is RibbonButton表示対象_計画のみ2D
+            Dim b計画のみ3D = RibbonComboBox表示対象.SelectedItem Is RibbonButton表示対象_計画のみ3D
+            Dim b計画実績 = RibbonComboBox表示対象.SelectedItem Is RibbonButton表示対象_計画実績
+            Dim b実績のみ = RibbonComboBox表示対象.SelectedItem Is RibbonButton表示対象_実績のみ
 
             Dim b空堀部表示 = RibbonCheckBox空堀部表示.Checked
             Dim b計画深度部表示 = RibbonCheckBox計画深度部表示.Checked
@@ -33,7 +33,7 @@ Partial Public Class frm_main
 
             ' This array, the sheet rows and m_YF_Model.杭 are indexed by the same i and must stay
             ' in the same order.
-            Dim arrPile位置 As dat_位置() = If(CType(RibbonComboBoxZ軸の設定.SelectedItem, C1.Win.Ribbon.RibbonItem) Is RibbonButton標高表示, m_位置_標高, m_位置_深度)
+            Dim arrPile位置 As dat_位置() = If(RibbonComboBoxZ軸の設定.SelectedItem Is RibbonButton標高表示, m_位置_標高, m_位置_深度)
 
             Dim cBottomToTopView As Boolean
             With m_Cmr.Target - m_Cmr.Eye
@@ -209,7 +209,7 @@ Partial Public Class frm_main
             ' 0. With m_Max_Z = 10, height 7 reads "7m" as elevation and "3m" as depth.
             For height As Double = m_Max_Z To m_Min_Z Step -1
                 v_left_far.Z = height - m_Max_Z
-                Dim str深度 = If(CType(RibbonComboBoxZ軸の設定.SelectedItem, C1.Win.Ribbon.RibbonItem) Is RibbonButton標高表示, height, m_Max_Z - height) & "m"
+                Dim str深度 = If(RibbonComboBoxZ軸の設定.SelectedItem Is RibbonButton標高表示, height, m_Max_Z - height) & "m"
                 Dim text_length = LenB(str深度)
                 ' Width is a quarter unit per LenB unit, shifted left by half that, and the
                 ' half-unit height is centred on the corner.
@@ -245,7 +245,7 @@ Partial Public Class frm_main
             GL.Color3(Color.FromArgb(m_YF_Model.設定.DepthColor))
             For height As Double = m_Max_Z To m_Min_Z Step -1
                 v_left_far.Z = height - m_Max_Z
-                Dim str深度 = If(CType(RibbonComboBoxZ軸の設定.SelectedItem, C1.Win.Ribbon.RibbonItem) Is RibbonButton標高表示, height, m_Max_Z - height) & "m"
+                Dim str深度 = If(RibbonComboBoxZ軸の設定.SelectedItem Is RibbonButton標高表示, height, m_Max_Z - height) & "m"
                 Dim text_length = LenB(str深度)
                 Dim vBottom As Vector3 = v_left_far + (vr * -text_length / 8 + vu * -1 / 4) * dblSize
                 Dim vr_text As Vector3 = vr * text_length / 4 * dblSize
@@ -280,8 +280,7 @@ Partial Public Class frm_main
         GL.Disable(EnableCap.Lighting)
         GL.LineWidth(1)
 
-        Dim v_target_eye = target - eye
-        Dim a As Vector3 = v_target_eye.Normalized()
+        Dim a As Vector3 = (target - eye).Normalized()
         ' The camera's right vector; together with up it spans the plane facing the viewer.
         Dim b As Vector3 = Vector3.Cross(up, eye - target)
         b.Normalize()
@@ -414,7 +413,7 @@ Partial Public Class frm_main
             GL.Disable(EnableCap.Lighting)
             ' Lowest plane first, so seen from above the faint planes are drawn back to front.
             For height As Double = m_Min_Z To m_Max_Z
-                Dim z = If(CType(RibbonComboBoxZ軸の設定.SelectedItem, C1.Win.Ribbon.RibbonItem) Is RibbonButton標高表示, height, m_Max_Z - height)
+                Dim z = If(RibbonComboBoxZ軸の設定.SelectedItem Is RibbonButton標高表示, height, m_Max_Z - height)
                 ' Every fifth displayed metre uses PlaneColor3; in depth mode with m_Max_Z = 12,
                 ' height 7 gives z = 5.
                 Dim c = Color.FromArgb(If(z Mod 5 = 0, m_YF_Model.設定.PlaneColor3, m_YF_Model.設定.PlaneColor2))
@@ -424,7 +423,7 @@ Partial Public Class frm_main
             ' Highest first for the downward-facing planes, which is back to front when seen from
             ' below.
             For height As Double = m_Max_Z To m_Min_Z Step -1 '反時計回りで外側を描画する
-                Dim z = If(CType(RibbonComboBoxZ軸の設定.SelectedItem, C1.Win.Ribbon.RibbonItem) Is RibbonButton標高表示, height, m_Max_Z - height)
+                Dim z = If(RibbonComboBoxZ軸の設定.SelectedItem Is RibbonButton標高表示, height, m_Max_Z - height)
                 Dim c = Color.FromArgb(If(CInt(z) Mod 5 = 0, m_YF_Model.設定.PlaneColor3, m_YF_Model.設定.PlaneColor2))
                 HorizontalPlane_Bottom(height, c)
             Next
@@ -489,12 +488,10 @@ Partial Public Class frm_main
 
         '北向き矢印
         Dim v_eye = 11 * (eye - target).Normalized
-        Dim v_target = Vector3.Zero
-        Dim v_up = up
-        Dim m = Matrix4d.LookAt(v_eye, v_target, v_up)
+        Dim m = Matrix4d.LookAt(v_eye, Vector3.Zero, up)
         GL.LoadMatrix(m)
         ' Viewport and matrices are left as set here; later drawing must set its own.
-        DirectionSign(v_eye, v_target, v_up)
+        DirectionSign(v_eye, Vector3.Zero, up)
     End Sub
 
     Private Function GetPointInXYPlane() As Vector3

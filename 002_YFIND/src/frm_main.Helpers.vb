@@ -79,7 +79,7 @@ Partial Public Class frm_main
     ''' </summary>
     ''' <param name="Col">変更する列</param>
     Private Sub Set杭一覧_表示(Col As Integer)
-        If {sht_杭一覧_Col.表示, sht_杭一覧_Col.実績データ表示}.Contains(CType(Col, sht_杭一覧_Col)) Then
+        If {sht_杭一覧_Col.表示, sht_杭一覧_Col.実績データ表示}.Contains(Col) Then
 
             Dim _selBlkVal? As Integer = Nothing
 

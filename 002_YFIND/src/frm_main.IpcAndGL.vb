@@ -186,13 +186,11 @@ Partial Public Class frm_main
 
         Dim data As Imaging.BitmapData = bmp.LockBits(New Rectangle(0, 0, bmp.Width, bmp.Height), Imaging.ImageLockMode.ReadWrite, Imaging.PixelFormat.Format32bppArgb)
 
-        Dim iptData As IntPtr = data.Scan0
-
 
         Dim intTextureAtlas As Integer
         intTextureAtlas = GL.GenTexture()
         GL.BindTexture(TextureTarget.Texture2D, intTextureAtlas)
-        GL.TexImage2D(TextureTarget.Texture2D, 0, PixelInternalFormat.Rgba, bmp.Width, bmp.Height, 0, OpenTK.Graphics.OpenGL.PixelFormat.Bgra, PixelType.UnsignedByte, iptData)
+        GL.TexImage2D(TextureTarget.Texture2D, 0, PixelInternalFormat.Rgba, bmp.Width, bmp.Height, 0, OpenTK.Graphics.OpenGL.PixelFormat.Bgra, PixelType.UnsignedByte, data.Scan0)
         ' The pixels stay locked until GL has copied them.
         bmp.UnlockBits(data)
         bmp.Dispose()

@@ -226,7 +226,7 @@ Partial Public Class frm_main
         ' ColumnHeaders object.
         AddHandler sht_杭一覧.ColumnHeaders.HeaderClick, AddressOf sht_杭一覧_HeaderClick
         RibbonComboBoxテーマ.Items.Add("")
-        DirectCast(C1ThemeController.GetThemes(), IEnumerable(Of String)).ToList().ForEach(Sub(theme As String)
+        C1ThemeController.GetThemes().ToList().ForEach(Sub(theme As String)
                                                                                             RibbonComboBoxテーマ.Items.Add(theme)
                                                                                         End Sub)
     End Sub

@@ -133,14 +133,7 @@ Partial Public Class frm_main
                 }
                 )
 
-                Dim mincolor As Color = ro_MinColor_Default
-                Dim midcolor5 As Color = ro_MidColor5_Default
-                Dim midcolor4 As Color = ro_MidColor4_Default
-                Dim midcolor3 As Color = ro_MidColor3_Default
-                Dim midcolor2 As Color = ro_MidColor2_Default
-                Dim midcolor1 As Color = ro_MidColor1_Default
-                Dim maxcolor As Color = ro_MaxColor_Default
-                Dim col As New List(Of Color)({mincolor, midcolor5, midcolor4, midcolor3, midcolor2, midcolor1, maxcolor})
+                Dim col As New List(Of Color)({ro_MinColor_Default, ro_MidColor5_Default, ro_MidColor4_Default, ro_MidColor3_Default, ro_MidColor2_Default, ro_MidColor1_Default, ro_MaxColor_Default})
                 m_YF_Model.設定.DataJaggedArray = New Data(en.Count - 1)() {}
                 For Each e In en.Select(Function(maxvalue, i) New With {.maxvalue = maxvalue, .i = i})
                     Dim minvalue As Double = 0
@@ -216,14 +209,7 @@ Partial Public Class frm_main
             For Each e In en.Select(Function(maxvalue, i) New With {.maxvalue = maxvalue, .i = i})
                 Dim minvalue As Double = 0
                 Dim maxvalue As Double = e.maxvalue
-                Dim mincolor As Color = ro_MinColor_Default
-                Dim midcolor5 As Color = ro_MidColor5_Default
-                Dim midcolor4 As Color = ro_MidColor4_Default
-                Dim midcolor3 As Color = ro_MidColor3_Default
-                Dim midcolor2 As Color = ro_MidColor2_Default
-                Dim midcolor1 As Color = ro_MidColor1_Default
-                Dim maxcolor As Color = ro_MaxColor_Default
-                Dim col As New List(Of Color)({mincolor, midcolor5, midcolor4, midcolor3, midcolor2, midcolor1, maxcolor})
+                Dim col As New List(Of Color)({ro_MinColor_Default, ro_MidColor5_Default, ro_MidColor4_Default, ro_MidColor3_Default, ro_MidColor2_Default, ro_MidColor1_Default, ro_MaxColor_Default})
                 m_YF_Model.設定.DataJaggedArray(e.i) = New Data(col.Count - 1) {}
                 For Each c In col.Select(Function(defcolor, j) New With {.defcolor = defcolor, .j = j})
                     'col.Countで割って多項して切って戻しを行った場合値がおかしくなることが判明したため既存を修正            2021/08/16
