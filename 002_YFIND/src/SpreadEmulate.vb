@@ -204,9 +204,9 @@ Public NotInheritable Class SpreadEmulate
                     ' affixes.
                     Dim ans As String = Format(Math.Abs(s.CellValue), nn.Digit)
 
-                    Dim PS As String = If(isExistPrefix, If(s.CellValue < 0, nn.NegativeSuffix, nn.PositiveSuffix)(0).ToString.Replace("$", currencySymbol), "")
+                    Dim Suffix As String = If(isExistPrefix, If(s.CellValue < 0, nn.NegativeSuffix, nn.PositiveSuffix)(0).ToString.Replace("$", currencySymbol), "")
 
-                    caption = Prefix & ans & PS
+                    caption = Prefix & ans & Suffix
                 End If
             Catch ex As Exception
                 caption = s.CellText

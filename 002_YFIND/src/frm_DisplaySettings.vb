@@ -487,8 +487,8 @@ Check:
     End Sub
 
     Private Sub btn_複写_Click(sender As Object, e As EventArgs) Handles btn_複写.Click
-        Dim usc_Copy As New frm_ColorCopy(f_main, tbc_設定.TabPages, tbc_設定.SelectedTab)
-        usc_Copy.ShowDialog()
+        Dim frm_Copy As New frm_ColorCopy(f_main, tbc_設定.TabPages, tbc_設定.SelectedTab)
+        frm_Copy.ShowDialog()
 
 
     End Sub

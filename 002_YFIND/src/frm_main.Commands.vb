@@ -93,9 +93,9 @@ Partial Public Class frm_main
             ' The site name is appended as "_" plus the name only when it contains no character
             ' invalid in a file name. Otherwise the default name is just the yyyyMMddHHmmss
             ' timestamp.
-            Dim Genba_ As String = If(Get現場名(m_YF_Model.現場).Trim.IndexOfAny(IO.Path.GetInvalidFileNameChars()) < 0, "_" + Get現場名(m_YF_Model.現場).Trim, "")
+            Dim siteName As String = If(Get現場名(m_YF_Model.現場).Trim.IndexOfAny(IO.Path.GetInvalidFileNameChars()) < 0, "_" + Get現場名(m_YF_Model.現場).Trim, "")
             saveFileDialog.AddExtension = True
-            saveFileDialog.FileName = Format(Now, "yyyyMMddHHmmss") & Genba_
+            saveFileDialog.FileName = Format(Now, "yyyyMMddHHmmss") & siteName
             saveFileDialog.Filter = "24 ビット ビットマップ (*.bmp)|*.bmp|JPEG (*.jpg)|*.jpg|TIFF (*.tiff)|*.tiff|PNG (*.png)|*.png"
 
             Cursor = Cursors.Default

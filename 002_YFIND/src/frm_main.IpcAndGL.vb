@@ -85,14 +85,14 @@ Partial Public Class frm_main
 
 
             Dim currentVersion = New VersionNumber()
-            Dim lastestVersion = New VersionNumber()
+            Dim latestVersion = New VersionNumber()
             VersionNumber.TryParse(My.Application.Info.Version.ToString(), currentVersion)
-            VersionNumber.TryParse(strLatestVersionNumber.Trim, lastestVersion)
-            If lastestVersion.CompareTo(currentVersion) > 0 Then
+            VersionNumber.TryParse(strLatestVersionNumber.Trim, latestVersion)
+            If latestVersion.CompareTo(currentVersion) > 0 Then
                 MessageBox.Show($"最新バージョンが公開されています。更新を開始します。{Environment.NewLine}※ソフトウェアは自動的に終了します！！", "Y-FINDバージョン更新", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Dim destFileName As String = Path.Combine(GetUserPath(), "yfind_setup.exe")
-                Dim dd = New DownloaderForm(Path.Combine(strURL, "yfind_setup.exe"), destFileName, Nothing)
-                Dim res = dd.ShowDialog()
+                Dim downloader = New DownloaderForm(Path.Combine(strURL, "yfind_setup.exe"), destFileName, Nothing)
+                Dim res = downloader.ShowDialog()
                 If res = DialogResult.OK Then
                     Application.ExitThread()
                     Process.Start(destFileName, "/silent")

@@ -391,9 +391,9 @@ Partial Public Class frm_main
             Dim pnl1 As Panel = elm.Item2
             Dim drg = elm.Item3
             Dim pnl2 As Panel = elm.Item4
-            Dim p_hno As Point = nud.PointToScreen(New Point(0, 0))
+            Dim p_nud As Point = nud.PointToScreen(New Point(0, 0))
             Dim p_pnl1 As Point = pnl1.PointToScreen(New Point(0, 0))
-            If ((p.X >= p_hno.X AndAlso p.X < p_hno.X + nud.Width AndAlso p.Y >= p_hno.Y AndAlso p.Y < p_hno.Y + nud.Height) _
+            If ((p.X >= p_nud.X AndAlso p.X < p_nud.X + nud.Width AndAlso p.Y >= p_nud.Y AndAlso p.Y < p_nud.Y + nud.Height) _
                 OrElse drg) _
                 AndAlso Not pnl2.Visible AndAlso Not m_Mousedown_Left AndAlso Not m_Mousedown_Right AndAlso pnl_main.Enabled Then
                 nud.Focus()
