@@ -1,6 +1,6 @@
 Imports YFIND
 
-''' <summary>Y29: the helpers the jobs rest on.</summary>
+''' <summary>The helpers the jobs rest on.</summary>
 Public Class HelperTests
 
     ''' <summary>Before any test method is compiled: Mono may run Settings' Shared initialisers then.</summary>

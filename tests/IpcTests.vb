@@ -8,8 +8,8 @@ Imports System.Threading
 Imports YFIND
 
 ''' <summary>
-''' Y2: the program started without a file shows what the sending program sends over IPC, with its
-''' flags. Y26: the on-screen keyboard in touch mode. Y25: the update check at start with a file.
+''' The program started without a file shows what the sending program sends over IPC, with its
+''' flags; the on-screen keyboard in touch mode; the update check at start with a file.
 ''' </summary>
 Public Class IpcTests : Implements IDisposable
 
@@ -38,7 +38,7 @@ Public Class IpcTests : Implements IDisposable
             SelectMany(Function(d) Directory.GetFiles(d)).ToList()
     End Function
 
-    ''' <summary>Y2 as a user runs it: YFIND.exe without a file, then the sending program (YLINK.exe).</summary>
+    ''' <summary>As a user runs it: YFIND.exe without a file, then the sending program (YLINK.exe).</summary>
     <Fact>
     Public Sub SendingProgram_ShowsTheSiteInTouchMode_AndCloseRequestEndsTheProgram()
         Dim home = ChildHome("ylink")
@@ -61,7 +61,7 @@ Public Class IpcTests : Implements IDisposable
         End Using
     End Sub
 
-    ''' <summary>Y2: a model with no piles, sent to the waiting program, is refused with one message, then the program ends.</summary>
+    ''' <summary>A model with no piles, sent to the waiting program, is refused with one message, then the program ends.</summary>
     <Fact>
     Public Sub SendingProgram_ModelWithoutPiles_OneMessageThenTheProgramEnds()
         Dim home = ChildHome("empty")
@@ -79,7 +79,7 @@ Public Class IpcTests : Implements IDisposable
         End Using
     End Sub
 
-    ''' <summary>Y2: the flags' effects on the window, the 閉じる button, and an error while loading.</summary>
+    ''' <summary>The flags' effects on the window, the 閉じる button, and an error while loading.</summary>
     <Fact>
     Public Sub Open_Flags_CloseButton_AndLoadError()
         Using s As New YfindSession()
@@ -126,7 +126,7 @@ Public Class IpcTests : Implements IDisposable
         End Using
     End Sub
 
-    ''' <summary>Y26: the keyboard beside the edited threshold cell and stripe box, typing through SendKeys, following the window.</summary>
+    ''' <summary>The keyboard beside the edited threshold cell and stripe box, typing through SendKeys, following the window.</summary>
     <Fact>
     Public Sub TouchMode_KeyboardBesideTheField_TypesAndFollowsTheWindow()
         Using s As New YfindSession()
@@ -175,7 +175,7 @@ Public Class IpcTests : Implements IDisposable
     End Sub
 
     ''' <summary>
-    ''' Y25 as a user runs it: a newer version.txt on the update server (the test server, reached
+    ''' As a user runs it: a newer version.txt on the update server (the test server, reached
     ''' through http_proxy) is announced, yfind_setup.exe is downloaded and started with /silent,
     ''' and the program ends; with no server reachable the file opens as usual.
     ''' </summary>

@@ -1,7 +1,7 @@
 Imports YFIND
 Imports YFIND_Model
 
-''' <summary>Y21 theme, Y22 user settings and Y23 per-site display settings, kept from one run of the
+''' <summary>Theme, user settings and per-site display settings, kept from one run of the
 ''' program to the next (each run a session closed before the next starts).</summary>
 Public Class KeptSettingsTests
 

@@ -2,7 +2,7 @@ Imports GrapeCity.Win.ElTabelleSheet
 Imports YFIND
 
 ''' <summary>
-''' Y6 pile list, Y7 column chooser, Y8 filter, Y10 item panel, Y11 detailed settings and Y12 other
+''' Pile list, column chooser, filter, item panel, detailed settings and other
 ''' colours, used on the sample through frm_main and the dialogs its handlers open.
 ''' </summary>
 Public Class ListAndSettingsTests
@@ -51,7 +51,7 @@ Public Class ListAndSettingsTests
         Return CType(s.GetField("m_DisplayListIndexArray"), Integer())
     End Function
 
-    ''' <summary>Y6: show/hide and measured columns, header toggles, Clear, Ctrl+C and the menu's copy.</summary>
+    ''' <summary>Show/hide and measured columns, header toggles, Clear, Ctrl+C and the menu's copy.</summary>
     <Fact>
     Public Sub PileList_ShowMeasuredHeaderClearAndCopy()
         Using s As New YfindSession()
@@ -109,7 +109,7 @@ Public Class ListAndSettingsTests
         End Using
     End Sub
 
-    ''' <summary>Y7: 初期値 then OK shows the default columns, OK shows a ticked one, Cancel changes nothing.</summary>
+    ''' <summary>初期値 then OK shows the default columns, OK shows a ticked one, Cancel changes nothing.</summary>
     <Fact>
     Public Sub ColumnChooser_DefaultsOkAndCancel()
         Using s As New YfindSession()
@@ -143,7 +143,7 @@ Public Class ListAndSettingsTests
         End Using
     End Sub
 
-    ''' <summary>Y8: the construction-date range decides which constructed piles show measured data.</summary>
+    ''' <summary>The construction-date range decides which constructed piles show measured data.</summary>
     <Fact>
     Public Sub Filter_NarrowsMeasuredDataToTheDateRange()
         Using s As New YfindSession()
@@ -169,7 +169,7 @@ Public Class ListAndSettingsTests
         Return Enumerable.Range(0, sht.MaxRows).Select(Function(r) CDec(sht(col, r).Value)).ToArray()
     End Function
 
-    ''' <summary>Y10: item choice, ±10, 中間値設定, digits-only min/max and 設定値を反映 into the settings and the view.</summary>
+    ''' <summary>Item choice, ±10, 中間値設定, digits-only min/max and 設定値を反映 into the settings and the view.</summary>
     <Fact>
     Public Sub ItemPanel_ChoiceStepsMiddleValuesAndApply()
         Using s As New YfindSession()
@@ -222,7 +222,7 @@ Public Class ListAndSettingsTests
         End Using
     End Sub
 
-    ''' <summary>Y10: 設定値を反映 refuses the same item twice and decreasing values, and applies nothing.</summary>
+    ''' <summary>設定値を反映 refuses the same item twice and decreasing values, and applies nothing.</summary>
     <Fact>
     Public Sub ItemPanel_ApplyRefusesSameItemAndDecreasingValues()
         Using s As New YfindSession()
@@ -251,7 +251,7 @@ Public Class ListAndSettingsTests
         Return f.tbc_設定.TabPages.Cast(Of TabPage)().First(Function(p) p.Text = tab).Controls.OfType(Of usc_DisplaySettings)().First()
     End Function
 
-    ''' <summary>Y11: the detailed settings dialog edits items, tables and colours; OK applies them to the panel and the view.</summary>
+    ''' <summary>The detailed settings dialog edits items, tables and colours; OK applies them to the panel and the view.</summary>
     <Fact>
     Public Sub DetailedSettings_EditAndOkRebuildsView()
         Using s As New YfindSession()
@@ -318,7 +318,7 @@ Public Class ListAndSettingsTests
         End Using
     End Sub
 
-    ''' <summary>Y11: 項目初期化 restores values and colours; OK refuses the same item twice and decreasing values;
+    ''' <summary>項目初期化 restores values and colours; OK refuses the same item twice and decreasing values;
     ''' 最小流量計算 refuses a non-positive input; キャンセル applies nothing.</summary>
     <Fact>
     Public Sub DetailedSettings_ResetRefusalsAndCancel()
@@ -375,7 +375,7 @@ Public Class ListAndSettingsTests
         End Using
     End Sub
 
-    ''' <summary>Y12: その他色設定's OK sets the label and 1 m plane colours, and the view is drawn in them.</summary>
+    ''' <summary>その他色設定's OK sets the label and 1 m plane colours, and the view is drawn in them.</summary>
     <Fact>
     Public Sub OtherColours_OkRedrawsLabelsAndPlanes()
         Using s As New YfindSession()

@@ -2,7 +2,7 @@ Imports System.Diagnostics
 Imports C1.Win.C1Command
 Imports YFIND
 
-''' <summary>Y24 the operation manual and Y27 the floating pile list and item panel, used with the
+''' <summary>The operation manual and the floating pile list and item panel, used with the
 ''' real pointer.</summary>
 Public Class ManualAndPanelsTests
 

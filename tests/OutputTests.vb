@@ -4,7 +4,7 @@ Imports System.Runtime.ExceptionServices
 Imports C1.Win.Ribbon
 Imports YFIND
 
-''' <summary>Y14–Y20: save, print, image export, clipboard, version and file information, pile information.</summary>
+''' <summary>Save, print, image export, clipboard, version and file information, pile information.</summary>
 Public Class OutputTests : Implements IDisposable
 
     Private Const Pending As String = "警告: 「設定値を反映」ボタンを押して、一旦表示を更新してください。"

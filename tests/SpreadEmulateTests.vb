@@ -2,7 +2,7 @@ Imports System.Resources
 Imports GrapeCity.Win.ElTabelleSheet
 Imports YFIND
 
-''' <summary>Y6 copy and Y29 paste through SpreadEmulate, on the pile list laid out from frm_main's resources.</summary>
+''' <summary>Copy and paste through SpreadEmulate, on the pile list laid out from frm_main's resources.</summary>
 Public Class SpreadEmulateTests
 
     ''' <summary>The pile list on a shown form, three rows: 表示 checked but in row 2, 施工済 in row 0, 号棟 A0.., 杭番 P0.., X.</summary>

@@ -3,7 +3,7 @@ Imports System.IO.Compression
 Imports Newtonsoft.Json
 Imports YFIND
 
-''' <summary>Y1: opening a .yfindz file, and its error paths.</summary>
+''' <summary>Opening a .yfindz file, and its error paths.</summary>
 Public Class StartTests
 
     Public Sub New()

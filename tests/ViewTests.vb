@@ -4,8 +4,8 @@ Imports C1.Win.Ribbon
 Imports YFIND
 
 ''' <summary>
-''' Y3 the 3D view, Y4 display target and Z axis, Y5 view operations, Y9 the rectangle pick,
-''' Y13 ribbon display toggles, Y28 splash cancel, close and the exit button; on the sample site.
+''' The 3D view, display target and Z axis, view operations, the rectangle pick, ribbon display
+''' toggles, splash cancel, close and the exit button; on the sample site.
 ''' </summary>
 Public Class ViewTests
 
@@ -102,9 +102,9 @@ Public Class ViewTests
 #End Region
 
     <Fact>
-    Public Sub Y3_PilesInThresholdColoursPassFailTopsPlanesLabelsAndNorthArrow()
+    Public Sub PilesInThresholdColoursPassFailTopsPlanesLabelsAndNorthArrow()
         Using s As New YfindSession()
-            Dim m = OpenSample(s, "Y3", Sub(model)
+            Dim m = OpenSample(s, "view", Sub(model)
                                             For Each record In model.杭(3).施工データ
                                                 record.流量 = 80
                                                 record.回転トルク = 14
@@ -149,9 +149,9 @@ Public Class ViewTests
     End Sub
 
     <Fact>
-    Public Sub Y4_DisplayTargetAndZAxisChooseTheDrawnLists()
+    Public Sub DisplayTargetAndZAxisChooseTheDrawnLists()
         Using s As New YfindSession()
-            Dim m = OpenSample(s, "Y4")
+            Dim m = OpenSample(s, "target")
             Dim lists = Function() CType(s.GetField("m_DisplayListIndexArray"), Integer())
             Dim depth = s.GetField("m_DisplayLists_深度"), height = s.GetField("m_DisplayLists_標高")
             ' Plan and actual: measured piles as measured (top with pass/fail, sides, planned depth), the two not built as planned.
@@ -179,9 +179,9 @@ Public Class ViewTests
     End Sub
 
     <Fact>
-    Public Sub Y5_DragsWheelTrackBarsAndSpinBoxesMoveTheView()
+    Public Sub DragsWheelTrackBarsAndSpinBoxesMoveTheView()
         Using s As New YfindSession()
-            Dim m = OpenSample(s, "Y5")
+            Dim m = OpenSample(s, "operations")
             Dim g = m.glc_3D, c = New Point(g.Width \ 2, g.Height \ 2)
             Dim deg = Math.PI / 180
             ' Zoom: a wheel notch on the view, the track bar (hundredths) and the spin box.
@@ -237,9 +237,9 @@ Public Class ViewTests
     End Sub
 
     <Fact>
-    Public Sub Y9_RectanglePicksThePilesUnderItAndCancelRestores()
+    Public Sub RectanglePicksThePilesUnderItAndCancelRestores()
         Using s As New YfindSession()
-            Dim m = OpenSample(s, "Y9")
+            Dim m = OpenSample(s, "pick")
             Dim g = m.glc_3D
             Dim column0 = Function() Enumerable.Range(0, 10).Select(Function(r) CInt(m.sht_杭一覧(0, r).Value)).ToArray()
             m.btn_選択.PerformClick()
@@ -271,9 +271,9 @@ Public Class ViewTests
     End Sub
 
     <Fact>
-    Public Sub Y13_RibbonTogglesAndLabelSizes()
+    Public Sub RibbonTogglesAndLabelSizes()
         Using s As New YfindSession()
-            Dim m = OpenSample(s, "Y13")
+            Dim m = OpenSample(s, "toggles")
             Dim lists = Function() CType(s.GetField("m_DisplayListIndexArray"), Integer())
             Dim depth = s.GetField("m_DisplayLists_深度")
             m.RibbonCheckBox空堀部表示.Checked = True
@@ -334,7 +334,7 @@ Public Class ViewTests
     End Sub
 
     <Fact>
-    Public Sub Y28_SplashCancelAsks_CloseSavesSettings_ExitButtonInTouchMode()
+    Public Sub SplashCancelAsks_CloseSavesSettings_ExitButtonInTouchMode()
         ' Cancelling the start asks; No goes on loading.
         Using s As New YfindSession()
             s.Answer = DialogResult.No
@@ -345,7 +345,7 @@ Public Class ViewTests
                                         s.Main.f_Splash.btn_キャンセル.PerformClick()
                                     End Sub
             cancel.Start()
-            Dim m = OpenSample(s, "Y28")
+            Dim m = OpenSample(s, "close")
             Assert.Contains("エラー: Y-FINDの起動を中止しますか。", s.Messages)
             Assert.True(m.Visible)
             Assert.Equal("計画本数：10", m.RibbonLabel計画本数.Text)
@@ -356,14 +356,14 @@ Public Class ViewTests
             m.RibbonTrackBar深度サイズ.Value = size
             m.Close()
             Pump(100)
-            Dim saved = StartTests.ReadYfindz(Path.Combine(UseTempHome(), "Y28.yfindz")).設定
+            Dim saved = StartTests.ReadYfindz(Path.Combine(UseTempHome(), "close.yfindz")).設定
             Assert.True(saved.chk_ワイヤーフレーム描画)
             Assert.Equal(size, saved.trk_深度サイズ)
         End Using
 
         ' In touch mode the exit button ends the program, keeping the site's settings.
         Dim model = YfindSession.Sample()
-        model.現場.現場名 = "Y28 touch"
+        model.現場.現場名 = "close touch"
         Using s As New YfindSession()
             s.Open(model, touch:=True)
             Dim m = s.Main
@@ -391,7 +391,7 @@ Public Class ViewTests
             splash.Show()
             cancelAt = splash.btn_キャンセル.PointToScreen(New Point(splash.btn_キャンセル.Width \ 2, splash.btn_キャンセル.Height \ 2))
         End Using
-        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "YFIND.exe") & """ " & StartTests.WriteYfindz(big, "Y28big")) With {.UseShellExecute = False}
+        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "YFIND.exe") & """ " & StartTests.WriteYfindz(big, "closebig")) With {.UseShellExecute = False}
         psi.EnvironmentVariables("MONO_IOMAP") = "all"
         Using p = Process.Start(psi)
             Try
