@@ -7,7 +7,7 @@ Public Class CalmeZoTests
         Return kb.Controls(0).Controls.OfType(Of Button).First(Function(b) b.Text = text)
     End Function
 
-    ''' <summary>C1: digit keys type into the focused field, CLR empties it, ENT sends Enter.</summary>
+    ''' <summary>Digit keys type into the focused field, CLR empties it, ENT sends Enter.</summary>
     <Fact>
     Public Sub NumberKeyboard_TypesClearsAndEnters()
         Using f As New Form With {.StartPosition = FormStartPosition.Manual, .Location = New Point(0, 0), .ClientSize = New Size(420, 420)},
@@ -41,7 +41,7 @@ Public Class CalmeZoTests
         End Using
     End Sub
 
-    ''' <summary>C2: a held key raises DelayOnClick after its wait, repeating at the interval when repeatable, once otherwise, never after release.</summary>
+    ''' <summary>A held key raises DelayOnClick after its wait, repeating at the interval when repeatable, once otherwise, never after release.</summary>
     <Fact>
     Public Sub KeyPanelButton_DelayOnClickWhileHeld()
         Using f As New Form With {.StartPosition = FormStartPosition.Manual, .Location = New Point(0, 0), .ClientSize = New Size(200, 200)},

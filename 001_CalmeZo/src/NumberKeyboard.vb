@@ -3,7 +3,6 @@ Imports System.Drawing.Design
 
 <ToolboxBitmap(GetType(CalmeZo.PanelButtonBase), "telvotor_mark.bmp")> _
 Public Class NumberKeyboard
-    Dim _key_type As Integer = 0
 
     ''' <summary>
     ''' SendKeys types into whichever control has focus, so this control is made unselectable to
@@ -57,10 +56,10 @@ Public Class NumberKeyboard
     ''' All ten digit keys share this handler for both Click and DelayOnClick, so holding a key
     ''' repeats its digit.
     ''' </summary>
-    Private Sub Keybord0KeyPanelButton_Click(sender As Object, e As EventArgs) Handles Keybord7KeyPanelButton.Click, Keybord9KeyPanelButton.Click, Keybord6KeyPanelButton.Click, Keybord5KeyPanelButton.Click, Keybord4KeyPanelButton.Click, Keybord3KeyPanelButton.Click, Keybord2KeyPanelButton.Click, Keybord1KeyPanelButton.Click, Keybord0KeyPanelButton.Click, Keybord8KeyPanelButton.Click, Keybord7KeyPanelButton.DelayOnClick, Keybord9KeyPanelButton.DelayOnClick, Keybord6KeyPanelButton.DelayOnClick, Keybord5KeyPanelButton.DelayOnClick, Keybord4KeyPanelButton.DelayOnClick, Keybord3KeyPanelButton.DelayOnClick, Keybord2KeyPanelButton.DelayOnClick, Keybord1KeyPanelButton.DelayOnClick, Keybord0KeyPanelButton.DelayOnClick, Keybord8KeyPanelButton.DelayOnClick
+    Private Sub DigitKeyPanelButton_Click(sender As Object, e As EventArgs) Handles Keybord7KeyPanelButton.Click, Keybord9KeyPanelButton.Click, Keybord6KeyPanelButton.Click, Keybord5KeyPanelButton.Click, Keybord4KeyPanelButton.Click, Keybord3KeyPanelButton.Click, Keybord2KeyPanelButton.Click, Keybord1KeyPanelButton.Click, Keybord0KeyPanelButton.Click, Keybord8KeyPanelButton.Click, Keybord7KeyPanelButton.DelayOnClick, Keybord9KeyPanelButton.DelayOnClick, Keybord6KeyPanelButton.DelayOnClick, Keybord5KeyPanelButton.DelayOnClick, Keybord4KeyPanelButton.DelayOnClick, Keybord3KeyPanelButton.DelayOnClick, Keybord2KeyPanelButton.DelayOnClick, Keybord1KeyPanelButton.DelayOnClick, Keybord0KeyPanelButton.DelayOnClick, Keybord8KeyPanelButton.DelayOnClick
         ' DelayOnClick comes from a timer thread, so the key is typed on this control's thread.
         If InvokeRequired Then
-            BeginInvoke(New EventHandler(AddressOf Keybord0KeyPanelButton_Click), sender, e)
+            BeginInvoke(New EventHandler(AddressOf DigitKeyPanelButton_Click), sender, e)
             Return
         End If
         Dim sendBtn As Button = sender

@@ -7,8 +7,8 @@ Partial Public MustInherit Class PanelButtonBase : Inherits Button
     Protected _delay_on_click_enabled As Boolean = False
     Protected _delay_on_click_repeatable As Boolean = False
 
-    ''' <summary>イベント発生をトリガーするスレッド</summary>
-    Protected _delay_click_thread As Threading.Timer = Nothing
+    ''' <summary>イベント発生をトリガーするタイマー</summary>
+    Protected _delay_click_timer As Threading.Timer = Nothing
 
 #Region "IFSCManager拡張"
     ''' <summary>
@@ -91,19 +91,19 @@ Partial Public MustInherit Class PanelButtonBase : Inherits Button
         MyBase.OnMouseDown(mevent)
         If _delay_on_click_enabled Then
             ' A press with another button while one is held replaces the running timer.
-            _delay_click_thread?.Dispose()
+            _delay_click_timer?.Dispose()
             ' The System.Threading.Timer callback runs on a thread-pool thread, not the UI thread,
             ' so DelayOnClick handlers must marshal any control access. It first fires after the
             ' wait time and then every interval. With the defaults of 2000 and 500, it fires at
             ' 2.0 s, 2.5 s, 3.0 s and so on while the button is held.
-            _delay_click_thread = New Threading.Timer(Sub()
+            _delay_click_timer = New Threading.Timer(Sub()
                                                           ' When not repeatable, the timer is disposed on its
                                                           ' first tick so the event fires at most once.
                                                           ' Clearing the field also makes OnMouseUp skip it; a
                                                           ' release may have cleared it already.
                                                           If _delay_on_click_repeatable = False Then
-                                                              _delay_click_thread?.Dispose()
-                                                              _delay_click_thread = Nothing
+                                                              _delay_click_timer?.Dispose()
+                                                              _delay_click_timer = Nothing
                                                           End If
                                                           ' Control.MouseButtons reads the live button state,
                                                           ' so a tick that lands after release raises nothing.
@@ -120,9 +120,9 @@ Partial Public MustInherit Class PanelButtonBase : Inherits Button
     Protected Overrides Sub OnMouseUp(mevent As System.Windows.Forms.MouseEventArgs)
         MyBase.OnMouseUp(mevent)
         ' Releasing the button stops any pending or repeating DelayOnClick.
-        If _delay_on_click_enabled AndAlso _delay_click_thread IsNot Nothing Then
-            _delay_click_thread.Dispose()
-            _delay_click_thread = Nothing
+        If _delay_on_click_enabled AndAlso _delay_click_timer IsNot Nothing Then
+            _delay_click_timer.Dispose()
+            _delay_click_timer = Nothing
         End If
     End Sub
 
