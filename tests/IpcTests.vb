@@ -193,8 +193,11 @@ Public Class IpcTests : Implements IDisposable
             Using yfind = StartMono("YFIND.exe", """" & yfindz & """", home, "http://127.0.0.1:" & server.Port & "/")
                 Try
                     Assert.True(PumpUntil(Function() WindowNames("^Y-FIND.+").Count > 0, 60000))  ' Y-FINDバージョン更新
-                    Xdo("search --onlyvisible --name ""^OK$"" mousemove --sync --window %1 10 10 click 1")  ' its OK
-                    Assert.True(PumpUntil(Function() yfind.HasExited, 60000))
+                    ' Its OK, clicked again until taken: on a busy machine the box's title shows before its button.
+                    Assert.True(PumpUntil(Function()
+                                              Xdo("search --onlyvisible --name ""^OK$"" mousemove --sync --window %1 10 10 click 1")
+                                              Return yfind.HasExited
+                                          End Function, 60000))
                     Assert.True(PumpUntil(Function() IO.File.Exists(marker), 30000))
                     Assert.Equal("/silent", IO.File.ReadAllText(marker))
                     Assert.Equal({"http://test-server.example/version.txt", "http://test-server.example/yfind_setup.exe"}, server.Requests.ToArray())
